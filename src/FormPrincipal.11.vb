@@ -286,7 +286,7 @@ FINAL_ACTUALIZACION:
             Dim z2s3 As String
             z2s1 = Year(XTIEMPO_ESPERA_CONEXIO)
             z2s2 = Strings.Right("00" & Month(XTIEMPO_ESPERA_CONEXIO), 2)
-            z2s3 = Strings.Right("00" & Day(XTIEMPO_ESPERA_CONEXIO), 2)
+            z2s3 = Strings.Right("00" & DateAndTime.Day(XTIEMPO_ESPERA_CONEXIO), 2)
             Dim zysd1 As String
             zysd1 = z2s1 & z2s2 & z2s3
             Z_ULTIMACONEXION.Text = zysd1

@@ -22,7 +22,7 @@ Partial Public Class FormPrincipal
         Dim Xtim As DateTime = Date.Now
 
         ' Zero-padding through Right: "00" & 7 gives "007", and its last two characters are "07".
-        L_RDAT00.Text = Year(Xtim) & "-" & Strings.Right("00" & Month(Xtim), 2) & "-" & Strings.Right("00" & Day(Xtim), 2)
+        L_RDAT00.Text = Year(Xtim) & "-" & Strings.Right("00" & Month(Xtim), 2) & "-" & Strings.Right("00" & DateAndTime.Day(Xtim), 2)
         L_RHOR00.Text = Strings.Right("00" & Hour(Xtim), 2) & ":" & Strings.Right("00" & Minute(Xtim), 2) & ":" & Strings.Right("00" & Second(Xtim), 2)
 
         Grid_ips.Top = Grid_Hours.Top

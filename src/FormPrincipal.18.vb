@@ -365,7 +365,7 @@ Partial Public Class FormPrincipal
             Dim Fecha As Date = Date.Now
             ' Month and day are left-padded to two digits, so month 3 and day 5 become "0305"
             ' after the year.
-            DATEOF = CStr(Year(Fecha)) & Strings.Right("00" & CStr(Month(Fecha)), 2) & Strings.Right("00" & CStr(Day(Fecha)), 2)
+            DATEOF = CStr(Year(Fecha)) & Strings.Right("00" & CStr(Month(Fecha)), 2) & Strings.Right("00" & CStr(DateAndTime.Day(Fecha)), 2)
             ' Records are handed to HISTORIC_LICENCIA in this order, each with a "<br>" suffix: a
             ' marker, the version text, two download locations, then the date. Each field ends
             ' with ";".

@@ -17,7 +17,7 @@ Partial Public Class FormPrincipal
         ' Path is C:\Belvotia\Lorrevik\<TIPUS>\logday\<year>\<yyyyMMdd>.dll, so each log type gets
         ' one file per day. Right("00" & 3, 2) gives "03", which keeps month and day at two
         ' digits.
-        AFITXER = "C:\Belvotia\Lorrevik\" & TIPUS & "\logday\" & Year(DATAHORA) & "\" & Year(DATAHORA) & Strings.Right("00" & Month(DATAHORA), 2) & Strings.Right("00" & Day(DATAHORA), 2) & ".dll"
+        AFITXER = "C:\Belvotia\Lorrevik\" & TIPUS & "\logday\" & Year(DATAHORA) & "\" & Year(DATAHORA) & Strings.Right("00" & Month(DATAHORA), 2) & Strings.Right("00" & DateAndTime.Day(DATAHORA), 2) & ".dll"
         ' The file is opened in append mode, so every call adds one line, stamped with the current
         ' time, to that day's log.
         Dim Writer As New System.IO.StreamWriter(AFITXER, True, System.Text.Encoding.UTF8)
@@ -30,7 +30,7 @@ Partial Public Class FormPrincipal
     End Sub
 
 
-    Private Sub FormPrincipal_Load(sender As Object, e As EventArgs)
+    Private Sub FormPrincipal_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The form starts hidden, and the app lives in the tray until it is opened.
         Visible = False
         NotifyIcon1.ContextMenuStrip = ContextMenuStrip1

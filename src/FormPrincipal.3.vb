@@ -14,7 +14,7 @@ Partial Public Class FormPrincipal
 
         Dim FORMAT_ACT As Date = Date.Now
         Dim DATAFORMAT_NUM
-        DATAFORMAT_NUM = Year(FORMAT_ACT) & Microsoft.VisualBasic.Right("00" & Month(FORMAT_ACT), 2) & Microsoft.VisualBasic.Right("00" & Day(FORMAT_ACT), 2)
+        DATAFORMAT_NUM = Year(FORMAT_ACT) & Microsoft.VisualBasic.Right("00" & Month(FORMAT_ACT), 2) & Microsoft.VisualBasic.Right("00" & DateAndTime.Day(FORMAT_ACT), 2)
         DATAFORMAT_NUM = DATAFORMAT_NUM & "_" & Microsoft.VisualBasic.Right("00" & Hour(TimeOfDay), 2) & Microsoft.VisualBasic.Right("00" & Minute(TimeOfDay), 2) & Microsoft.VisualBasic.Right("00" & Second(TimeOfDay), 2)
 
         Dim TOTALFILES

@@ -68,7 +68,7 @@ Partial Public Class FormPrincipal
         ' LEER_FICHERO_IPCONFIG, because that one matches against C_NETWORKS and reads nothing
         ' when it is empty.
         On Error Resume Next
-        Dim WI = Security.Principal.WindowsIdentity.GetCurrent
+        Dim WI = System.Security.Principal.WindowsIdentity.GetCurrent
 
         LEER_FICHERO_FIREWALL()
         LEER_FICHERO_XNETSH()
