@@ -575,4 +575,17 @@ Partial Public Class FormPrincipal
     End Sub
 
 
+    ''' <summary>
+    ''' Writes the lines queued in List_Comandos to K\bat\K365NOMBRE.bat, empties the list and runs it.
+    ''' </summary>
+    Sub CREAR_BAT_PROG(N, NOMBRE)
+        Dim FICHERO = "C:\Belvotia\Lorrevik\K\bat\K365" & NOMBRE & ".bat"
+        If File.Exists(FICHERO) Then Kill(FICHERO)
+        For Each LINEA In List_Comandos.Items
+            CREAR_BAT(FICHERO, LINEA)
+        Next
+        List_Comandos.Items.Clear()
+        CONSOLA(FICHERO)
+    End Sub
+
 End Class
