@@ -158,7 +158,7 @@ Partial Public Class FormPrincipal
         B_OK.BackColor = B_OK9.BackColor
     End Sub
 
-    Private Sub Grid_Hours_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+    Private Sub Grid_Hours_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Grid_Hours.CellContentClick
         ' Column 0 holds the row labels and is never painted.
         If Grid_Hours.CurrentCell.ColumnIndex >= 1 Then
             Grid_Hours.Item(Grid_Hours.CurrentCell.ColumnIndex, Grid_Hours.CurrentCell.RowIndex).Style.BackColor = B_OK.BackColor
@@ -170,7 +170,7 @@ Partial Public Class FormPrincipal
             ' Only an exact "S" fills the day. Any other answer, or a cancelled prompt, leaves the
             ' column unchanged.
             If A = "S" Then
-                For D As Integer = 1 To 95
+                For D As Integer = 1 To Grid_Hours.RowCount - 1
                     Grid_Hours.Item(Grid_Hours.CurrentCell.ColumnIndex, D).Style.BackColor = B_OK.BackColor
                     Grid_Hours.Item(Grid_Hours.CurrentCell.ColumnIndex, D).Style.ForeColor = B_OK.BackColor
                 Next

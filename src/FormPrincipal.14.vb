@@ -4,7 +4,7 @@ Imports System.Text
 Partial Public Class FormPrincipal
     Inherits System.Windows.Forms.Form
 
-    Private Sub Grid_Hours_CellContentClick_2(sender As Object, e As DataGridViewCellEventArgs) Handles Grid_Hours.CellContentClick
+    Private Sub Grid_Hours_CellContentClick_2(sender As Object, e As DataGridViewCellEventArgs)
         Dim pctrim
 
         Dim pencontradoY, pencontradoZ, pencontrado As Boolean
@@ -226,12 +226,12 @@ Partial Public Class FormPrincipal
         L_XDATA.Text = DateTime.Now
 
         ' A zero or empty interval skips the run but leaves the timer running. Unchecking the
-        ' firewall option stops the timer.
+        ' anti-ransomware option stops the timer.
         If C_MINUTECRYPTO.Text = "0" Or C_MINUTECRYPTO.Text = "" Then
             Exit Sub
         End If
 
-        If O_ACTIVARFIREWALL.Checked = False Then
+        If O_ACTIVARKRYPTO.Checked = False Then
             TimerCrypto.Enabled = False
             Exit Sub
         End If

@@ -381,7 +381,7 @@ BYE:
 
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         MsgBox(ModulEncrypt.DESENCRYPTACIO("037081770810308103081030810308103148740836208362083620836214874"))
     End Sub
 
@@ -418,7 +418,7 @@ BYE:
         Me.Visible = True
     End Sub
 
-    Private Sub Label72_Click(sender As Object, e As EventArgs)
+    Private Sub Label72_Click(sender As Object, e As EventArgs) Handles Label72.Click
 
         Dim ZIPAJE As Object
 
@@ -463,7 +463,7 @@ BYE:
         End If
     End Sub
 
-    Private Sub O_CHECKIPS_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub O_CHECKIPS_CheckedChanged(sender As Object, e As EventArgs) Handles O_CHECKIPS.CheckedChanged
 
         If O_CHECKIPS.Checked Then
             O_CHECKIPS.Refresh()

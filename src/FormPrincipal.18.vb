@@ -232,7 +232,7 @@ Partial Public Class FormPrincipal
         StatusStrip1.Refresh()
     End Sub
 
-    Private Sub O_TOOLS_Click(sender As Object, e As EventArgs)
+    Private Sub O_TOOLS_Click(sender As Object, e As EventArgs) Handles O_TOOLS.Click
         HISTORIC("Z", "OPEN OPTION TOOLS")
         GroupBoxTools.Top = PictureInit.Top
         GroupBoxTools.Left = PictureInit.Left
@@ -241,10 +241,16 @@ Partial Public Class FormPrincipal
         GroupBoxTools.Visible = True
     End Sub
 
-    Private Sub TimerComandos_Tick(sender As Object, e As EventArgs)
+    Private Sub TimerComandos_Tick(sender As Object, e As EventArgs) Handles TimerComandos.Tick
+        ' Runs the orders queued by the web platform (ZOR lines), then empties the queue.
+        For Each ORDEN In ListBoxComandos.Items
+            CONSOLA(ORDEN)
+        Next
+        ListBoxComandos.Items.Clear()
+        TimerComandos.Enabled = False
     End Sub
 
-    Private Sub O_DESBLOQUEAR_Click(sender As Object, e As EventArgs)
+    Private Sub O_DESBLOQUEAR_Click(sender As Object, e As EventArgs) Handles O_DESBLOQUEAR.Click
         If Z_DESBLOQUEAR.Visible = False Then
             Z_DESBLOQUEAR.Visible = True
             BTN_DESBLOQUEAR.Visible = True
@@ -254,7 +260,7 @@ Partial Public Class FormPrincipal
         End If
     End Sub
 
-    Private Sub O_BLOQUEAR_Click(sender As Object, e As EventArgs)
+    Private Sub O_BLOQUEAR_Click(sender As Object, e As EventArgs) Handles O_BLOQUEAR.Click
         BOTON_BLOQUEAR()
     End Sub
 
@@ -269,7 +275,7 @@ Partial Public Class FormPrincipal
         End If
     End Sub
 
-    Private Sub BTN_DESBLOQUEAR_Click_1(sender As Object, e As EventArgs)
+    Private Sub BTN_DESBLOQUEAR_Click_1(sender As Object, e As EventArgs) Handles BTN_DESBLOQUEAR.Click
         If Z_DESBLOQUEAR.Text = "" Then Exit Sub
         ' Unlocks only on an exact match. The entry is cleared whether or not it matched.
         If Z_DESBLOQUEAR.Text = Z_LICPASS.Text Then
@@ -282,7 +288,7 @@ Partial Public Class FormPrincipal
         Z_DESBLOQUEAR.Text = ""
     End Sub
 
-    Private Sub O_BACKUP365_Click_1(sender As Object, e As EventArgs)
+    Private Sub O_BACKUP365_Click_1(sender As Object, e As EventArgs) Handles O_BACKUP365.Click
         ' The label text must equal "Licencia Premium" exactly.
         If Z_LICENSE.Text <> "Licencia Premium" Then
             MsgBox("Opción bloqueada en esta versión.", , "Licencia Lorrevik")
@@ -310,7 +316,7 @@ Partial Public Class FormPrincipal
         ACTUALIZAR_LORREVIK()
     End Sub
 
-    Private Sub Label75_Click(sender As Object, e As EventArgs)
+    Private Sub Label75_Click(sender As Object, e As EventArgs) Handles Label75.Click
         ' Toggles the unlock box between masked and plain text.
         If Z_DESBLOQUEAR.PasswordChar = "*" Then
             Z_DESBLOQUEAR.PasswordChar = ("")
