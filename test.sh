@@ -9,7 +9,7 @@ if [ -n "$need" ]; then
   apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
 fi
-dotnet build tests/Lorrevik.Tests/Lorrevik.Tests.vbproj -nologo -v q
+dotnet build tests/Lorrevik.Tests/Lorrevik.Tests.vbproj -nologo -v q -clp:ErrorsOnly
 export PATH="$PWD/stubs:$PATH"
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 out=$(mktemp)
