@@ -485,6 +485,9 @@ Partial Public Class FormPrincipal
             pextension = Mid(pminutdertot, ppos2 + 1, Len(pminutdertot) - ppos2)
             pextension2 = Mid(pminutdertot, 1, ppos3) 'principal
             pextension3 = Mid(pminutdertot, ppos3 + 1, ppos2 - ppos3 - 1)
+            ' Under Mono the folder listing joins with / (C:\Docs\/report.docx), and a base name
+            ' /report is no search pattern: the / is dropped.
+            If Strings.Left(pextension3, 1) = "/" Then pextension3 = Mid(pextension3, 2)
 
             'verificar carpetas si esta la carpteta en list_from2 entonces es YUMMY!
             ListCrypto.Items.Clear()
