@@ -109,7 +109,7 @@ Partial Public Class FormPrincipal
             pos2 = InStr(cadena1, "SerialNumber")
             pos4 = InStr(cadena1, "Status")
             pos5 = InStr(cadena1, "Tag")
-            cadena3 = LTrim(LTrim(Mid(cadena2, 1, pos2 - 1))) 'NOMBRE DE LA PLACA BASE
+            cadena3 = LTrim(RTrim(Mid(cadena2, 1, pos2 - 1))) 'NOMBRE DE LA PLACA BASE
             cadena3 = cadena3 & " Serial:" & LTrim(RTrim(Mid(cadena2, pos2, pos4 - pos2))) 'SERIAL NUMBER
             cadena3 = cadena3 & " Estado:" & LTrim(RTrim(Mid(cadena2, pos4, pos5 - pos4))) 'ESTADO
             DataGridViewHardware.Rows.Add("Placa Base - SN", cadena3, "WMPB00")
