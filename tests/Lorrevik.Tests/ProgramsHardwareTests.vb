@@ -1,4 +1,11 @@
 Public Class ProgramsHardwareTests
+    Implements IDisposable
+
+    Private ReadOnly form As FormPrincipal = NewForm()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+    End Sub
 
     ' Fixed-width line: each cell padded to W characters, as wmic, PowerShell and winget lay out columns.
     Private Shared Function Cols(w As Integer, ParamArray v() As String) As String
@@ -10,11 +17,11 @@ Public Class ProgramsHardwareTests
         File.WriteAllLines(name, lines, System.Text.Encoding.Unicode)
     End Sub
 
-    Private Shared Function Codes(form As FormPrincipal) As String
+    Private Function Codes() As String
         Return String.Join(",", form.DataGridViewHardware.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(2).Value)))
     End Function
 
-    Private Shared Function Value(form As FormPrincipal, code As String) As String
+    Private Function Value(code As String) As String
         Return form.DataGridViewHardware.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(2).Value) = code).Cells(1).Value.ToString()
     End Function
 
@@ -28,12 +35,12 @@ Public Class ProgramsHardwareTests
              Cols(30, "Contabilidad Pyme 2019", "ARP\Machine\X64\ContaPyme", "4.2", "", ""))
     End Sub
 
-    Private Shared Sub HardwareDumps(Optional cpuStatus As String = "OK")
+    Private Shared Sub HardwareDumps()
         Dim I = "C:\Belvotia\Lorrevik\I\bat\"
         Dump(I & "21pb.dll", Cols(20, "Product", "SerialNumber", "Status", "Tag"), Cols(20, "PRIME B450M-A", "190456789012345", "OK", "Base Board"))
         Dump(I & "11name.dll", "Name", "PC-OFICINA")
         Dump(I & "23cpu.dll", Cols(45, "Name", "NumberOfCores", "NumberOfLogicalProcessors", "Status", "StatusInfo"),
-             Cols(45, "Intel(R) Core(TM) i5-10400 CPU @ 2.90GHz", "6", "12", cpuStatus, "3"))
+             Cols(45, "Intel(R) Core(TM) i5-10400 CPU @ 2.90GHz", "6", "12", "OK", "3"))
         Dump(I & "22marca.dll", "Manufacturer", "ASUSTeK COMPUTER INC.")
         Dump(I & "32sizec.dll", "Size", "256060514304")
         Dump(I & "32sizecfree.dll", "FreeSpace", "107374182400")
@@ -56,7 +63,6 @@ Public Class ProgramsHardwareTests
 
     <Fact>
     Public Sub Programs_ListedOnWindows_MarksCycle_AndWingetRunsOncePerMark()
-        Dim form = NewForm()
         form.Show()
         form.Z_LICENSE.Text = "Licencia Standard"
         Raise(form.O_UPDATE365)
@@ -72,6 +78,7 @@ Public Class ProgramsHardwareTests
         Assert.Equal({"Contabilidad Pyme 2019", "ARP\Machine\X64\ContaPyme", "4.2", "", "", ""},
                      Enumerable.Range(0, 6).Select(Function(c) CStr(g.Item(c, 1).Value)))
 
+        ' Four clicks on the winget row, two on the other; then one each to mark ACTUALIZAR and DESINSTALAR.
         Dim seen As New List(Of String)
         For Each row In {0, 0, 0, 0, 1, 1}
             CallPrivate(form, "DataGridViewProgs_CellClick", g, New DataGridViewCellEventArgs(4, row))
@@ -92,7 +99,6 @@ Public Class ProgramsHardwareTests
 
     <Fact>
     Public Sub Programs_NotWindows_WritesDenied_ThenNothingIsListedEvenOnWindows()
-        Dim form = NewForm()
         ProgramsList()
         form.Z_WINDOWS.Text = form.VERIF_WINDOWS()
         form.LISTAR_ESPECIFICACIONES_PROGRAMAS365()
@@ -104,7 +110,6 @@ Public Class ProgramsHardwareTests
 
     <Fact>
     Public Sub Hardware_PanelListsEveryDump_AndFichaGoesToNotepad()
-        Dim form = NewForm()
         form.Show()
         form.Z_LICENSE.Text = "Licencia Premium"
         Raise(form.O_HARDWARE365)
@@ -115,21 +120,20 @@ Public Class ProgramsHardwareTests
         HardwareDumps()
         form.LISTAR_ESPECIFICACIONES_HARDWARE365()
         Assert.Equal("WTPC00,WWIN00,WNPC00,WPPC00,WBPB00,WMPB00,WDCE00,WDCL00,WDCS00,WDCF00,WRAF01,WRAC01,WRAI01,WRAM00," &
-                     "WURC01,WURC02,WURD00,WGPU01,WPRT01,WWARII,WWARLL,WWARBB,WWARKK,WWARFF,WWARUU", Codes(form))
+                     "WURC01,WURC02,WURD00,WGPU01,WPRT01,WWARII,WWARLL,WWARBB,WWARKK,WWARFF,WWARUU", Codes())
         Assert.Equal("Procesador", form.DataGridViewHardware.Item(0, 3).Value)
-        Assert.Equal("Máquina Física", Value(form, "WTPC00"))
         Assert.Equal(form.VERIF_WINDOWS().Trim(), form.Z_WINDOWS.Text)
         Assert.Equal("PC-OFICINA", form.Z_NAMEPC.Text)
         Assert.Equal("A1B2C3D4", form.Z_IDPC.Text)
-        Assert.Equal("238", Value(form, "WDCE00"))
-        Assert.Equal("8", Value(form, "WRAC01"))
-        Assert.Equal("BANK 0 - Kingston - KHX2666C16/8G - SN:1A2B3C4D - Estado:OK", Value(form, "WRAI01"))
-        Assert.Equal("C: INTERNO -  - 100\250Gb - Espacio Estado:OK", Value(form, "WURC01"))
-        Assert.Equal("D: LECTOR -  - \Gb - Desconectado Estado:OK", Value(form, "WURC02"))
-        Assert.Equal("0 - Tipo:SSD - Modelo:Samsung SSD 970 - SN:S4EWNX0N123 - Salud:Healthy - Estado:OK", Value(form, "WURD00"))
-        Assert.Equal("1 - Tipo:NVIDIA GeForce GTX 1650 - Resolución:1920x1080 - Refresco:144 - Ram asignada:4 - Estado:OK", Value(form, "WGPU01"))
-        Assert.Equal("1 - HP LaserJet Oficina (HP Universal Printing PCL 6) - Port:IP_192.0.2.7 - Predeterminada", Value(form, "WPRT01"))
-        Assert.Equal("N", Value(form, "WWARII"))
+        Assert.Equal("238", Value("WDCE00"))
+        Assert.Equal("8", Value("WRAC01"))
+        Assert.Equal("BANK 0 - Kingston - KHX2666C16/8G - SN:1A2B3C4D - Estado:OK", Value("WRAI01"))
+        Assert.Equal("C: INTERNO -  - 100\250Gb - Espacio Estado:OK", Value("WURC01"))
+        Assert.Equal("D: LECTOR -  - \Gb - Desconectado Estado:OK", Value("WURC02"))
+        Assert.Equal("0 - Tipo:SSD - Modelo:Samsung SSD 970 - SN:S4EWNX0N123 - Salud:Healthy - Estado:OK", Value("WURD00"))
+        Assert.Equal("1 - Tipo:NVIDIA GeForce GTX 1650 - Resolución:1920x1080 - Refresco:144 - Ram asignada:4 - Estado:OK", Value("WGPU01"))
+        Assert.Equal("1 - HP LaserJet Oficina (HP Universal Printing PCL 6) - Port:IP_192.0.2.7 - Predeterminada", Value("WPRT01"))
+        Assert.Equal("N", Value("WWARII"))
 
         Raise(form.L_FICTECNIC)
         Dim csv = "C:\Belvotia\Lorrevik\T\config\Config" & Now.ToString("yyyyMMdd") & ".csv"
@@ -138,12 +142,15 @@ Public Class ProgramsHardwareTests
         Assert.Equal({"Licencia;" & form.Z_LICUSER.Text, "Version programa;" & form.Z_VERSIONPROG.Text, "Tipo PC;Máquina Física"}, lines.Skip(1).Take(3))
         Assert.Equal(3 + form.DataGridViewHardware.Rows.Count, lines.Length)
         Assert.Contains("Nombre PC;PC-OFICINA", lines)
+        For n = 1 To 50 ' Shell does not wait for the Notepad stand-in
+            If StubLog().Contains("Notepad.exe " & csv) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
         Assert.Contains("Notepad.exe " & csv, StubLog())
     End Sub
 
     <Fact>
     Public Sub Hardware_CpuAndBoardColumnCuts_AndCpuNotOkMarksWarning()
-        Dim form = NewForm()
         form.Z_LICENSE.Text = "Licencia Standard"
         Dim I = "C:\Belvotia\Lorrevik\I\bat\"
         Dump(I & "21pb.dll", Cols(20, "Product", "SerialNumber", "Status", "Tag"), Cols(20, "Virtual Machine", "0000-0012-3456", "OK", "Base Board"))
@@ -155,12 +162,34 @@ Public Class ProgramsHardwareTests
         Next
         form.RESETEAR_ERRORES_PLATFORM("INICIO", "", "")
         form.VERIFICAR_ERRORES_A_INFORMAR("WWARII", "")
-        Assert.Equal("WTPC00,WMPB00,WPPC00,WWARII,WWARLL", Codes(form))
-        Assert.Equal("Máquina Virtual", Value(form, "WTPC00"))
-        Assert.Equal("Virtual Machine Serial:0000-0012-3456 Estado:OK", Value(form, "WMPB00"))
-        Assert.Equal("AMD Ryzen 5 3600 Cores:6 Logic:12 Estado:Degraded", Value(form, "WPPC00"))
-        Assert.Equal("S", Value(form, "WWARII"))
+        Assert.Equal("WTPC00,WMPB00,WPPC00,WWARII,WWARLL", Codes())
+        Assert.Equal("Máquina Virtual", Value("WTPC00"))
+        Assert.Equal("Virtual Machine Serial:0000-0012-3456 Estado:OK", Value("WMPB00"))
+        Assert.Equal("AMD Ryzen 5 3600 Cores:6 Logic:12 Estado:Degraded", Value("WPPC00"))
+        Assert.Equal("S", Value("WWARII"))
         Assert.True(form.TimerUpdateInfo.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Hardware_MissingListingsAddNoRow_ErrorRowsFollowLicence()
+        form.Z_LICENSE.Text = "Licencia Standard"
+        HardwareDumps()
+        For Each f In {"24memory", "32sizec", "31unidades", "33discos", "25gpu", "26printers"}
+            File.Delete("C:\Belvotia\Lorrevik\I\bat\" & f & ".dll")
+        Next
+        form.LISTAR_ESPECIFICACIONES_HARDWARE365()
+        Assert.Equal("WTPC00,WWIN00,WNPC00,WPPC00,WBPB00,WMPB00,WDCL00,WDCS00,WDCF00,WWARII,WWARLL", Codes())
+        form.Z_LICENSE.Text = "Licencia incorrecta"
+        form.LISTAR_ESPECIFICACIONES_HARDWARE365()
+        Assert.Equal("WTPC00,WWIN00,WNPC00,WPPC00,WBPB00,WMPB00,WDCL00,WDCS00,WDCF00", Codes())
+    End Sub
+
+    <Fact>
+    Public Sub RamFormFactorAndDriveTypeNames()
+        Assert.Equal({"DESCONOCIDO", "OTRO", "SIMM", "DIMM", "SODIMM", "FB-DIMM", "DESCONOCIDO"},
+                     {"0", "1", "7", "8", "12", "24", "9"}.Select(Function(c) CStr(form.TIPODERAM(c))))
+        Assert.Equal({"EXTRAIBLE ", "INTERNO   ", "RED       ", "LECTOR    ", "DESCONOCIDO"},
+                     {"2", "3", "4", "5", "6"}.Select(Function(c) CStr(form.TIPODEDISCO(c))))
     End Sub
 
 End Class
