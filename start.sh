@@ -7,6 +7,8 @@ cd "$(dirname "$0")"
 dotnet build src/Lorrevik.vbproj -nologo -v q
 mkdir -p run
 cd run
+# An installation starts with an empty backup job list; the start-up diagnostics read it.
+[ -e 'C:\Belvotia\Lorrevik\B\config\copies.dll' ] || : > 'C:\Belvotia\Lorrevik\B\config\copies.dll'
 export PATH="$PWD/../stubs:$PATH"
 if [ -n "${DISPLAY:-}" ]; then
   exec mono ../src/bin/Debug/net48/Lorrevik.exe

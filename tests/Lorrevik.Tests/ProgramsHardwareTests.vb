@@ -35,7 +35,7 @@ Public Class ProgramsHardwareTests
              Cols(30, "Contabilidad Pyme 2019", "ARP\Machine\X64\ContaPyme", "4.2", "", ""))
     End Sub
 
-    Private Shared Sub HardwareDumps()
+    Friend Shared Sub HardwareDumps()
         Dim I = "C:\Belvotia\Lorrevik\I\bat\"
         Dump(I & "21pb.dll", Cols(20, "Product", "SerialNumber", "Status", "Tag"), Cols(20, "PRIME B450M-A", "190456789012345", "OK", "Base Board"))
         Dump(I & "11name.dll", "Name", "PC-OFICINA")
