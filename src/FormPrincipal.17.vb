@@ -71,7 +71,7 @@ Partial Public Class FormPrincipal
         PORT = "C:\Belvotia\Lorrevik\R\bat\macini.dll"
         ' Quotes and % are removed from the adapter name so they cannot close the quoted find
         ' argument or be expanded by cmd as a variable.
-        CONSOLA("getmac /fo list /v | find """ & Replace(Replace(C_NETWORKS.Text, """", ""), "%", "") & """ > " & PORT)
+        CONSOLA("getmac /fo table /v | find """ & Replace(Replace(C_NETWORKS.Text, """", ""), "%", "") & """ > " & PORT)
         ' The files are only read if they exist after this fixed wait; otherwise that read is
         ' skipped.
         Threading.Thread.Sleep(5000)
@@ -239,7 +239,7 @@ SALIR:
             LIMIT = Grid_ips.Rows.Count
 
             For i = 0 To MACHINE_NUMBER - 1
-                NUM_CUR = 0
+                NUM_CUR = -1
                 ID_IP = LTrim(RTrim(Mid(ListBoxIP.Items(i), 1, 15)))
                 ' The MAC starts at column 18 and is 17 characters long, as in aa-bb-cc-dd-ee-ff.
                 PREF1 = LTrim(RTrim(Mid(ListBoxIP.Items(i), 18, 17)))
@@ -247,7 +247,7 @@ SALIR:
                     If Grid_ips.Item(0, KS).Value = ID_IP Then
                         Grid_ips.Item(2, KS).Value = PREF1
                         Grid_ips.Item(4, KS).Value = "Ok"
-                        ' NUM_CUR stays 0 when no grid row has this IP.
+                        ' NUM_CUR stays -1 when no grid row has this IP.
                         NUM_CUR = KS
                         Exit For
                     End If

@@ -206,8 +206,8 @@ Partial Public Class FormPrincipal
                         Archivo_Linea = Mid(Archivo_Linea, 1, Pos1 - 1)
                         Pos2 = InStrRev(Archivo_Linea, " ")
                         Nombre_host = Mid(Archivo_Linea, Pos2 + 1, Len(Archivo_Linea) - 1)
-                        ' Zero means no grid row to fill, so grid row 0 is never written here.
-                        If ACTIVOips <> 0 Then
+                        ' -1 means no grid row to fill.
+                        If ACTIVOips >= 0 Then
                             Grid_ips(1, ACTIVOips).Value = Nombre_host
                             Grid_ips.Update()
                         End If

@@ -546,7 +546,7 @@ Final3:
         Grid_Hours.Rows.Clear()
         xSTART = 0
 
-        Grid_Hours.Rows.Add(47)
+        Grid_Hours.Rows.Add(48)
         Grid_Hours.Update()
         Grid_Hours.Refresh()
 

@@ -567,6 +567,7 @@ Partial Class FormPrincipal
         '
         'Grid_Hours
         '
+        Me.Grid_Hours.AllowUserToAddRows = False
         Me.Grid_Hours.AllowUserToDeleteRows = False
         Me.Grid_Hours.AllowUserToResizeRows = False
         Me.Grid_Hours.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
