@@ -5,7 +5,7 @@ Public Class FirewallTests
     Private Const NETSH = "C:\Belvotia\Lorrevik\F\bat\11xnetsh.dll"
     Private Const IPCONF = "C:\Belvotia\Lorrevik\F\bat\11ip.dll"
 
-    ''' <summary>Writes the week's schedule file through CREAR_FICHERO_FIREWALL, every cell at LEVEL.</summary>
+    ''' <summary>Writes a week's schedule through CREAR_FICHERO_FIREWALL: every cell at LEVEL, or the given 08H30 line.</summary>
     Private Sub Schedule(form As FormPrincipal, tipus As String, level As Integer, Optional line0830 As String = Nothing)
         For h = 0 To 47
             Dim slot = Format(h \ 2, "00") & "H" & If(h Mod 2 = 0, "00", "30")
@@ -26,78 +26,79 @@ Public Class FirewallTests
 
     <Fact>
     Public Sub J9_SetUp_DefaultSchedule_Levels_Hosts_Network()
-        Dim form = NewForm()
-        form.Show()
-        form.Z_LICENSE.Text = "Licencia Premium"
-        Raise(form.O_FIREWALL365)
-        Assert.True(form.GroupBoxFirewall.Visible)
-        Assert.True(form.Grid_Hours.Visible)
-        Assert.Equal({10, 5, 8}, {form.Grid_Redes.ColumnCount, form.Grid_ips.ColumnCount, form.Grid_Hours.ColumnCount})
+        Using form = NewForm()
+            form.Show()
+            form.Z_LICENSE.Text = "Licencia Premium"
+            Raise(form.O_FIREWALL365)
+            Assert.True(form.GroupBoxFirewall.Visible)
+            Assert.True(form.Grid_Hours.Visible)
+            Assert.Equal({10, 5, 8}, {form.Grid_Redes.ColumnCount, form.Grid_ips.ColumnCount, form.Grid_Hours.ColumnCount})
 
-        File.WriteAllLines(NETSH, {"", "Estado admin.  Estado          Tipo             Nombre de interfaz", New String("-"c, 73),
-            "Habilitado     Conectado       Dedicado         Wi-Fi",
-            "Habilitado     Desconectado    Dedicado         Bluetooth",
-            "Deshabilitado  Desconectado    Dedicado         VPN",
-            "Habilitado     Conectado       Dedicado         Ethernet"})
-        File.WriteAllLines(IPCONF, {"", "Configuración IP de Windows", "", "   Nombre de host. . . . . . . . . : PC-01", "",
-            "Adaptador de LAN inalámbrica Wi-Fi:", "",
-            "   Descripción . . . . . . . . . . . . . . . : Intel(R) Wi-Fi 6",
-            "   Dirección física. . . . . . . . . . . . . : 11-22-33-44-55-66",
-            "   DHCP habilitado . . . . . . . . . . . . . : sí",
-            "   Dirección IPv4. . . . . . . . . . . . . . : 10.0.0.7(Preferido) ",
-            "   Máscara de subred . . . . . . . . . . . . : 255.0.0.0",
-            "   Puerta de enlace predeterminada . . . . . : ",
-            "   NetBIOS sobre TCP/IP. . . . . . . . . . . : habilitado", "",
-            "Adaptador de Ethernet Ethernet:", "",
-            "   Descripción . . . . . . . . . . . . . . . : Intel(R) Ethernet",
-            "   Dirección física. . . . . . . . . . . . . : 00-1A-2B-3C-4D-5E",
-            "   DHCP habilitado . . . . . . . . . . . . . : no",
-            "   Dirección IPv4. . . . . . . . . . . . . . : 192.168.1.50(Preferido) ",
-            "   Máscara de subred . . . . . . . . . . . . : 255.255.255.0",
-            "   Puerta de enlace predeterminada . . . . . : 192.168.1.1",
-            "   Servidores DNS. . . . . . . . . . . . . . : 8.8.8.8",
-            "                                       8.8.4.4",
-            "   NetBIOS sobre TCP/IP. . . . . . . . . . . : habilitado"})
-        form.LISTAR_ESPECIFICACIONES_FIREWALL365()
+            File.WriteAllLines(NETSH, {"", "Estado admin.  Estado          Tipo             Nombre de interfaz", New String("-"c, 73),
+                "Habilitado     Conectado       Dedicado         Wi-Fi",
+                "Habilitado     Desconectado    Dedicado         Bluetooth",
+                "Deshabilitado  Desconectado    Dedicado         VPN",
+                "Habilitado     Conectado       Dedicado         Ethernet"})
+            File.WriteAllLines(IPCONF, {"", "Configuración IP de Windows", "", "   Nombre de host. . . . . . . . . : PC-01", "",
+                "Adaptador de LAN inalámbrica Wi-Fi:", "",
+                "   Descripción . . . . . . . . . . . . . . . : Intel(R) Wi-Fi 6",
+                "   Dirección física. . . . . . . . . . . . . : 11-22-33-44-55-66",
+                "   DHCP habilitado . . . . . . . . . . . . . : sí",
+                "   Dirección IPv4. . . . . . . . . . . . . . : 10.0.0.7(Preferido) ",
+                "   Máscara de subred . . . . . . . . . . . . : 255.0.0.0",
+                "   Puerta de enlace predeterminada . . . . . : ",
+                "   NetBIOS sobre TCP/IP. . . . . . . . . . . : habilitado", "",
+                "Adaptador de Ethernet Ethernet:", "",
+                "   Descripción . . . . . . . . . . . . . . . : Intel(R) Ethernet",
+                "   Dirección física. . . . . . . . . . . . . : 00-1A-2B-3C-4D-5E",
+                "   DHCP habilitado . . . . . . . . . . . . . : no",
+                "   Dirección IPv4. . . . . . . . . . . . . . : 192.168.1.50(Preferido) ",
+                "   Máscara de subred . . . . . . . . . . . . : 255.255.255.0",
+                "   Puerta de enlace predeterminada . . . . . : 192.168.1.1",
+                "   Servidores DNS. . . . . . . . . . . . . . : 8.8.8.8",
+                "                                       8.8.4.4",
+                "   NetBIOS sobre TCP/IP. . . . . . . . . . . : habilitado"})
+            form.LISTAR_ESPECIFICACIONES_FIREWALL365()
 
-        ' No schedule file: the default one is written and shown, 48 slots at level 5.
-        Assert.True(File.Exists("C:\Belvotia\Lorrevik\F\config\xtimes.dll"))
-        Assert.Equal(48, form.Grid_Hours.RowCount)
-        Assert.Equal("00H00", form.Grid_Hours.Item(0, 0).Value)
-        Assert.Equal("23H30", form.Grid_Hours.Item(0, 47).Value)
-        For r = 0 To 47
-            For d = 1 To 7
-                Assert.Equal(5, form.DEVOLVER_COLOR(d, r))
+            ' No schedule file: the default one is written and shown, 48 slots at level 5.
+            Assert.True(File.Exists("C:\Belvotia\Lorrevik\F\config\xtimes.dll"))
+            Assert.Equal(48, form.Grid_Hours.RowCount)
+            Assert.Equal("00H00", form.Grid_Hours.Item(0, 0).Value)
+            Assert.Equal("23H30", form.Grid_Hours.Item(0, 47).Value)
+            For r = 0 To 47
+                For d = 1 To 7
+                    Assert.Equal(5, form.DEVOLVER_COLOR(d, r))
+                Next
             Next
-        Next
 
-        ' Adapters: enabled and connected only; the one with a gateway is picked and saved.
-        Assert.Equal({"Wi-Fi", "Ethernet"}, form.C_NETWORKS.Items.Cast(Of String)())
-        Assert.Equal(2, form.Grid_Redes.RowCount)
-        Assert.Equal("Ethernet", form.C_NETWORKS.Text)
-        Assert.Equal({"MANUAL", "192.168.1.50", "255.255.255.0", "192.168.1.1", "8.8.8.8", "8.8.4.4", "00-1A-2B-3C-4D-5E"},
-                     {form.C_TIPO.Text, form.Z_IP.Text, form.Z_MASK.Text, form.Z_GATEWAY.Text, form.Z_DNS1.Text, form.Z_DNS2.Text, form.Z_MYMACADDRESS.Text})
-        Raise(form.L_IPCONFIG)
-        Assert.True(form.Grid_Redes.Visible)
-        Assert.Equal({"Wi-Fi", "Ok", "Intel(R) Wi-Fi 6", "sí", "10.0.0.7", "255.0.0.0", "", "", "", "11-22-33-44-55-66"},
-                     Enumerable.Range(0, 10).Select(Function(c) CStr(form.Grid_Redes.Item(c, 0).Value)))
+            ' Adapters: enabled and connected only; the one with a gateway is picked and saved.
+            Assert.Equal({"Wi-Fi", "Ethernet"}, form.C_NETWORKS.Items.Cast(Of String)())
+            Assert.Equal(2, form.Grid_Redes.RowCount)
+            Assert.Equal("Ethernet", form.C_NETWORKS.Text)
+            Assert.Equal({"MANUAL", "192.168.1.50", "255.255.255.0", "192.168.1.1", "8.8.8.8", "8.8.4.4", "00-1A-2B-3C-4D-5E"},
+                         {form.C_TIPO.Text, form.Z_IP.Text, form.Z_MASK.Text, form.Z_GATEWAY.Text, form.Z_DNS1.Text, form.Z_DNS2.Text, form.Z_MYMACADDRESS.Text})
+            Raise(form.L_IPCONFIG)
+            Assert.True(form.Grid_Redes.Visible)
+            Assert.Equal({"Wi-Fi", "Ok", "Intel(R) Wi-Fi 6", "sí", "10.0.0.7", "255.0.0.0", "", "", "", "11-22-33-44-55-66"},
+                         Enumerable.Range(0, 10).Select(Function(c) CStr(form.Grid_Redes.Item(c, 0).Value)))
 
-        ' A schedule from the web (FHOR00 lines) replaces the default one.
-        Schedule(form, "VACIO", 5, "08H30;1;2;3;4;5;5;5;")
-        CallPrivate(form, "LEER_FICHERO_FIREWALL")
-        Assert.Equal({1, 2, 3, 4, 5, 5, 5}, Enumerable.Range(1, 7).Select(Function(d) CInt(form.DEVOLVER_COLOR(d, 17))))
-        Assert.Equal(48, form.ListBoxFire.Items.Cast(Of String)().Count(Function(l) l <> ""))
+            ' A schedule from the web (FHOR00 lines) replaces the default one.
+            Schedule(form, "VACIO", 5, "08H30;1;2;3;4;5;5;5;")
+            form.LEER_FICHERO_FIREWALL()
+            Assert.Equal({1, 2, 3, 4, 5, 5, 5}, Enumerable.Range(1, 7).Select(Function(d) CInt(form.DEVOLVER_COLOR(d, 17))))
+            Assert.Equal(48, form.ListBoxFire.Items.Cast(Of String)().Count(Function(l) l <> ""))
 
-        ' Excluded sites and the network fields are saved and read back.
-        form.List_perso.Items.Add("blocked.example")
-        form.CREAR_FICHERO_FIREWALLHOSTS()
-        form.LEER_FICHERO_FIREWALLHOSTS()
-        Assert.Equal({"blocked.example"}, form.List_perso.Items.Cast(Of String)())
-        form.Z_DNS2.Text = "1.0.0.1"
-        Raise(form.PictureBox9)
-        form.Z_IP.Text = "" : form.Z_DNS2.Text = "" : form.C_NETWORKS.Text = ""
-        form.LEER_FICHERO_FIREWALL_IP()
-        Assert.Equal({"Ethernet", "MANUAL", "192.168.1.50", "1.0.0.1"}, {form.C_NETWORKS.Text, form.C_TIPO.Text, form.Z_IP.Text, form.Z_DNS2.Text})
+            ' Excluded sites and the network fields are saved and read back.
+            form.List_perso.Items.Add("blocked.example")
+            form.CREAR_FICHERO_FIREWALLHOSTS()
+            form.LEER_FICHERO_FIREWALLHOSTS()
+            Assert.Equal({"blocked.example"}, form.List_perso.Items.Cast(Of String)())
+            form.Z_DNS2.Text = "1.0.0.1"
+            Raise(form.PictureBox9)
+            form.Z_IP.Text = "" : form.Z_DNS2.Text = "" : form.C_NETWORKS.Text = ""
+            form.LEER_FICHERO_FIREWALL_IP()
+            Assert.Equal({"Ethernet", "MANUAL", "192.168.1.50", "1.0.0.1"}, {form.C_NETWORKS.Text, form.C_TIPO.Text, form.Z_IP.Text, form.Z_DNS2.Text})
+        End Using
     End Sub
 
     <Fact>
@@ -177,6 +178,61 @@ Public Class FirewallTests
         Dim rows = form.Grid_ips.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", {0, 1, 2, 4}.Select(Function(c) r.Cells(c).Value))).ToArray()
         Assert.Equal({"192.168.1.50|PC-01|00-1A-2B-3C-4D-5E|Ok", "192.168.1.1|router.lan|00-11-22-33-44-55|Ok",
                       "192.168.1.20|PC-02|AA-BB-CC-DD-EE-FF|Ok", "192.168.1.255||FF-FF-FF-FF-FF-FF|Ok"}, rows)
+    End Sub
+
+    <Fact>
+    Public Sub Slot_SameLevelAsAppliedPreviousSlotIsOnlyMarked_OtherLevelIsApplied()
+        Dim row = Now.Hour * 2 + Now.Minute \ 30, day = Weekday(Now, FirstDayOfWeek.Monday)
+        If row = 0 Then Return ' 00H00 has no previous slot: always applied (J10)
+        Dim form = NewForm()
+        ManualNetwork(form)
+        Schedule(form, "RELLENADO", 5)
+        form.LEER_FICHERO_FIREWALL()
+        form.Grid_Hours.Item(day, row - 1).Value = "."
+        form.VERIFICAR_FIREWALL()
+        Assert.Equal(".", form.Grid_Hours.Item(day, row).Value)
+        Assert.Equal(2, form.Grid_Hours.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)()).Count(Function(c) "." = c.Value))
+        Assert.Equal("", StubLog())
+
+        form.ESTABLECER_VALOR_CASILLA("4", day, row, "")
+        form.VERIFICAR_FIREWALL()
+        Assert.Contains("static 1.1.1.3 validate=no", StubLog())
+    End Sub
+
+    <Fact>
+    Public Sub ShellCharacters_StopTheNetworkChange_AndSkipOnlyTheirSite()
+        Dim form = NewForm()
+        For Each bad In {"a""b", "a%b", "a&b", "a|b", "a<b", "a>b", "a^b", "a" & vbCr & "b", "a" & vbLf & "b"}
+            Assert.False(CallPrivate(form, "ARGUMENTO_SEGURO", bad), bad)
+        Next
+        For Each good In {"Wi-Fi 2", "192.168.1.1", "", Nothing}
+            Assert.True(CallPrivate(form, "ARGUMENTO_SEGURO", good))
+        Next
+        ManualNetwork(form)
+        form.C_NETWORKS.Text = "Ethernet"" & calc"
+        form.CAMBIAR_FIREWALL(3)
+        Assert.Equal("", StubLog())
+
+        form.C_NETWORKS.Text = "Ethernet"
+        form.List_perso.Items.AddRange({"bad.example & calc", "ok.example"})
+        form.CAMBIAR_FIREWALL(3)
+        Assert.Contains("127.0.0.1       ok.example >>", StubLog())
+        Assert.DoesNotContain("calc", StubLog())
+    End Sub
+
+    <Fact>
+    Public Sub EachLevelButton_PaintsItsOwnLevel_AndSavingKeepsIt()
+        Dim form = NewForm()
+        form.LEER_FICHERO_FIREWALL()
+        Dim buttons = {form.B_OK0, form.B_OK1, form.B_OK2, form.B_OK3, form.B_OK4, form.B_OK5, form.B_OK6, form.B_OK7, form.B_OK8, form.B_OK9}
+        For k = 0 To 9
+            Raise(buttons(k))
+            form.Grid_Hours.CurrentCell = form.Grid_Hours.Item(1 + k Mod 7, k + 1)
+            CallPrivate(form, "Grid_Hours_CellContentClick", form.Grid_Hours, New DataGridViewCellEventArgs(1 + k Mod 7, k + 1))
+        Next
+        form.CREAR_FICHERO_XTIMES()
+        form.LEER_FICHERO_FIREWALL()
+        Assert.Equal(Enumerable.Range(0, 10), Enumerable.Range(0, 10).Select(Function(k) CInt(form.DEVOLVER_COLOR(1 + k Mod 7, k + 1))))
     End Sub
 
 End Class
