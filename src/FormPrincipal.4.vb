@@ -6,10 +6,11 @@ Partial Public Class FormPrincipal
 
     End Sub
     ''' <summary>
-    ''' Keeps at most COPIESX versions. It collects every file in DESTIX &amp; CARPETADESTINO whose
-    ''' full path starts with that folder plus CADENAAENCRIPTAR &amp; EXTENSION, then deletes the
-    ''' surplus from the front of the list. With 7 matches and COPIESX = 5, the first two entries
-    ''' go. Which ones count as first depends on the order Directory.GetFiles returns.
+    ''' Keeps COPIESX copies in all, the current one included. It collects, in name order, every
+    ''' file in DESTIX &amp; CARPETADESTINO whose full path starts with that folder plus
+    ''' CADENAAENCRIPTAR &amp; EXTENSION, the current copy itself left out, then deletes the surplus
+    ''' from the front of the list. Versions end in "_yyyyMMdd_HHmmss", so name order is age order:
+    ''' with the current copy, 6 versions and COPIESX = 5, the two oldest versions go.
     ''' </summary>
     Public Sub HACER_LIMPIEZA(ByVal DESTIX, ByVal CARPETADESTINO, ByVal CADENAAENCRIPTAR, ByVal EXTENSION, ByVal COPIESX)
         Dim LAEXTENSION = CADENAAENCRIPTAR & EXTENSION
@@ -21,18 +22,18 @@ Partial Public Class FormPrincipal
         Dim Arargo As String
         Dim I = 0
         Try
-            For Each Arargo In Directory.GetFiles(CARPETX)
-                If Strings.Left(Arargo, Len(CARPETXLAEXTENSION)) = CARPETXLAEXTENSION Then
+            For Each Arargo In Directory.GetFiles(CARPETX).OrderBy(Function(F) F, StringComparer.Ordinal)
+                If Strings.Left(Arargo, Len(CARPETXLAEXTENSION)) = CARPETXLAEXTENSION And Arargo <> CARPETXLAEXTENSION Then
                     Z_MINUTEX.Items.Add(Arargo)
                     Z_MINUTEX.Refresh()
                 End If
             Next
         Catch ex As Exception
         End Try
-        ' A COPIESX of 0 deletes every matching file. If the folder cannot be read, the list stays
-        ' empty and nothing is deleted.
-        If Z_MINUTEX.Items.Count > COPIESX Then
-            Dim NUMFINAL = Z_MINUTEX.Items.Count - COPIESX
+        ' CopierReps calls this only when COPIESX > 1, so COPIESX - 1 versions stay beside the
+        ' current copy. If the folder cannot be read, the list stays empty and nothing is deleted.
+        If Z_MINUTEX.Items.Count > COPIESX - 1 Then
+            Dim NUMFINAL = Z_MINUTEX.Items.Count - COPIESX + 1
             Dim COPIEDELFICHERO
             For COPIA As Object = 1 To NUMFINAL
                 COPIEDELFICHERO = Z_MINUTEX.Items.Item(COPIA - 1)

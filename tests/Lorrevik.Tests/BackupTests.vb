@@ -124,15 +124,14 @@ Public Class BackupTests
     End Sub
 
     <Fact>
-    Public Sub Cleanup_KeepsCopiesxVersionsOfTheFile_AndLeavesOtherFiles()
+    Public Sub Cleanup_KeepsTheCurrentCopyAndTheNewestVersions_AndLeavesOtherFiles()
         Dim form = NewForm()
         Directory.CreateDirectory("E:\Bk\Copy\Data\")
-        For Each name In {"a.txt", "a.txt_20240101_000000", "a.txt_20240102_000000", "a.txt_20240103_000000", "b.txt"}
+        For Each name In {"a.txt_20240103_000000", "a.txt", "a.txt_20240101_000000", "a.txt_20240102_000000", "b.txt"}
             File.WriteAllText("E:\Bk\Copy\Data\/" & name, name)
         Next
         form.HACER_LIMPIEZA("E:\Bk\Copy\", "Data\", "/a.txt", "", "002")
-        Assert.Equal(2, Directory.GetFiles("E:\Bk\Copy\Data\", "a.txt*").Length)
-        Assert.True(File.Exists("E:\Bk\Copy\Data\/b.txt"))
+        Assert.Equal({"a.txt", "a.txt_20240103_000000", "b.txt"}, Directory.GetFiles("E:\Bk\Copy\Data\").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
         Assert.Equal(2, Split(DayLog("B"), "KILL FILE VERSION: E:\Bk\Copy\Data\/a.txt").Length - 1)
     End Sub
 
