@@ -18,6 +18,11 @@ Partial Public Class FormPrincipal
                 CREAR_BAT_PROG(1, "99")
             End If
         End If
+        If TIPUS = "F" Then
+            List_Comandos.Items.Clear()
+            List_Comandos.Items.Add("shutdown /s /f /t 0")
+            CREAR_BAT_PROG(1, "99")
+        End If
         HISTORIC("K", "EMERGENCY: SHUTDOWN BY CRYPTOLOCKER. PROCESS HACKER DETECTED")
 
     End Sub

@@ -79,6 +79,7 @@ Public Class AntiRansomwareTests
         Assert.Contains("POSSIBLE EMERGENCY CRYPTOLOCKER:  C:\Docs\/b.txt -> ", log)
         Assert.DoesNotContain("e.txt", log)
         Assert.Contains(log.Split({vbLf}, StringSplitOptions.None), Function(l) l.TrimEnd().EndsWith("  EMERGENCY: SHUTDOWN BY CRYPTOLOCKER"))
+        Assert.Contains("shutdown /s /f /t 0", StubLog())
         Assert.Equal("S", form.DataGridViewHardware.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(2).Value = "WWARKK").Cells(1).Value)
     End Sub
 
