@@ -9,6 +9,8 @@ mkdir -p run
 cd run
 # An installation starts with an empty backup job list; the start-up diagnostics read it.
 [ -e 'C:\Belvotia\Lorrevik\B\config\copies.dll' ] || : > 'C:\Belvotia\Lorrevik\B\config\copies.dll'
+# Windows' hardware tools leave their listings for the diagnostics; stubs/ stands in for them.
+[ -e 'C:\Belvotia\Lorrevik\I\bat\21pb.dll' ] || ../stubs/hardware-listings
 export PATH="$PWD/../stubs:$PATH"
 if [ -n "${DISPLAY:-}" ]; then
   exec mono ../src/bin/Debug/net48/Lorrevik.exe
