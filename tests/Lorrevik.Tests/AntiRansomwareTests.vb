@@ -95,7 +95,9 @@ Public Class AntiRansomwareTests
         form.VERIFICAR_EXISTENCIA_CRYPTOPROCESS()
         Dim log = StubLog()
         Assert.Equal(2, Count(log, "admin=disabled"))
+        Assert.Contains("netsh interface set interface name=""Ethernet"" admin=disabled", log)
         Assert.Contains("netsh interface set interface name=""Wi-Fi"" admin=disabled", log)
+        Assert.Equal(0, form.List_Comandos.Items.Count)
         Assert.Contains("PROCESS HACKER DETECTED", DayLog("K"))
     End Sub
 
