@@ -56,7 +56,7 @@ Module ModulEncrypt
             CADENAORIGEN = DESENCRYPTACIO(XTEXT)
             XTEXTCLARO = XTEXTCLARO & vbLf & CADENAORIGEN
             XCUENTA = XCUENTA + 1
-        Loop Until XCUENTA > 100
+        Loop Until sr.EndOfStream
         sr.Close()
         LLEGIR_MISSATGE = XTEXTCLARO
         If System.IO.File.Exists(XFICHERO) Then Kill(XFICHERO)
@@ -91,6 +91,8 @@ Module ModulEncrypt
         For i = 1 To XLARGADANA
             CARACTER = Mid(SMSFINAL, i, 1)
             XCARRECODIFICADA = ENCRYPTACIOLETRA(CARACTER)
+            ' A character outside the table has no code and is left out.
+            If XCARRECODIFICADA = "" Then Continue For
             XCARRECODIFICADA = XCARRECODIFICADA * XNUMEROCLAVE
             XCARRECODIFICADA = Right("00000" & XCARRECODIFICADA, 5)
             XFINAL = XFINAL & XCARRECODIFICADA
@@ -1125,7 +1127,7 @@ Module ModulEncrypt
         On Error GoTo SORTIR
         Dim XFITXERLOCAL As String = "C:\Belvotia\Backup365\" & USUARI & "\arpa\" & "arpa.bat"
         If File.Exists(XFITXERLOCAL) Then
-            Shell(XFITXERLOCAL, AppWinStyle.MinimizedFocus)
+            Shell(XFITXERLOCAL, AppWinStyle.MinimizedFocus, True)
         End If
 SORTIR:
     End Sub

@@ -211,6 +211,8 @@ Public Class WebModuleTests
         Next
         Assert.Equal("059", Left(ModulEncrypt.ENCRYPTACIO("a", "01"), 3))
         Assert.Equal("011", Left(ModulEncrypt.ENCRYPTACIO("a", 11), 3))
+        ' A character outside the table is left out, not decoded as another text.
+        Assert.Equal("ab", ModulEncrypt.DESENCRYPTACIO(ModulEncrypt.ENCRYPTACIO("a""b", "07")))
 
         Assert.Equal("", ModulEncrypt.LLEGIR_MISSATGE(SRV, "BOB", "ANA", ""))
         ModulEncrypt.ENVIAR_MISSATGE(SRV, "ANA", "BOB", "hola Bob")
