@@ -19,7 +19,8 @@ Partial Public Class FormPrincipal
         ' digits.
         AFITXER = "C:\Belvotia\Lorrevik\" & TIPUS & "\logday\" & Year(DATAHORA) & "\" & Year(DATAHORA) & Strings.Right("00" & Month(DATAHORA), 2) & Strings.Right("00" & DateAndTime.Day(DATAHORA), 2) & ".dll"
         ' The file is opened in append mode, so every call adds one line, stamped with the current
-        ' time, to that day's log.
+        ' time, to that day's log. The year's folder is made first, as a new year has none.
+        System.IO.Directory.CreateDirectory("C:\Belvotia\Lorrevik\" & TIPUS & "\logday\" & Year(DATAHORA) & "\")
         Dim Writer As New System.IO.StreamWriter(AFITXER, True, System.Text.Encoding.UTF8)
         Try
             Writer.WriteLine(Now & "  " & TEXTE)
@@ -110,7 +111,8 @@ Partial Public Class FormPrincipal
                 Z_ACTUAL.Refresh()
                 Try
                     ' Only the top-level files of the source are listed here. LireRep adds its
-                    ' subfolders.
+                    ' subfolders. A source that cannot be listed is logged and reported, and the
+                    ' other sources and the destinations go on.
                     Dim filePaths As String() = Directory.GetFiles(List_From.Items(J))
                     For Each filePath As String In filePaths
                         ListBox1.Items.Add(filePath)
@@ -120,10 +122,12 @@ Partial Public Class FormPrincipal
                         Z_TOTALFILES.Text = ListBox1.Items.Count
                         Z_TOTALFILES.Refresh()
                     Next filePath
-                Catch ex As Exception
-                End Try
 
-                LireRep((List_From.Items(J)))
+                    LireRep((List_From.Items(J)))
+                Catch ex As Exception
+                    HISTORIC("B", "ERROR READ FOLDER: " & List_From.Items(J))
+                    VERIFICAR_ERRORES_A_INFORMAR("WWARBB", "S")
+                End Try
             Next J
 
             If BOOLX1 = 1 Then

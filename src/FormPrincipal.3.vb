@@ -8,8 +8,8 @@ Partial Public Class FormPrincipal
 
     Public Sub CopierReps(ByVal DESTIX, ByVal COPIESX, ByVal CLOUDX, ByVal ENCRYPX, ByVal EXECUTAR, ByVal NUMEROC)
 
-        ' Every failing statement falls through to the next one, so a file that cannot be read,
-        ' moved or copied is passed over and the loop keeps going with the next list entry.
+        ' Every failing statement falls through to the next one, so the loop keeps going with the
+        ' next list entry. A file that cannot be moved or copied is logged, reported and not counted.
         On Error Resume Next
 
         Dim FORMAT_ACT As Date = Date.Now
@@ -125,21 +125,17 @@ Partial Public Class FormPrincipal
                     Dim FILEDESTI_COPIES_PREV
                     FILEDESTI_COPIES_PREV = FILEDESTI & SDD1
                     ' Only with more than one copy kept is the previous version renamed with its
-                    ' own timestamp, as "_YYYYMMDD_HHMMSS"; otherwise it is deleted below and
-                    ' overwritten.
+                    ' own timestamp, as "_YYYYMMDD_HHMMSS"; otherwise it is overwritten below.
+                    Err.Clear()
                     If COPIESX > 1 Then
                         File.Move(FILEDESTI, FILEDESTI_COPIES_PREV)
                     End If
-                    ' After a successful move the file is gone, so this delete only acts when
-                    ' COPIESX is 1 or less, or the move failed.
-                    If File.Exists(FILEDESTI) Then
-                        Kill(FILEDESTI)
-                    End If
+                    ' The old copy is replaced only by a copy that succeeds, and stays when the
+                    ' move failed.
+                    If Err.Number = 0 Then File.Copy(FILEDESTI2, FILEDESTI, True) 'copio directori destí
+                    If Err.Number <> 0 Then GoTo errorcopia
                     ' Changed files are counted together with new ones in the NEW FILES total.
                     CONTA_FILES = CONTA_FILES + 1
-                    ' File.Copy without an overwrite flag throws if the target exists, which is
-                    ' why the old copy is moved or deleted first.
-                    File.Copy(FILEDESTI2, FILEDESTI) 'copio directori destí
                     If CLOUDX = "S" Then
                         Dim FILE_EXTCLOUD2
                         FILE_EXTCLOUD2 = DESTIX & "Cloud\" & LONGITUD
@@ -204,8 +200,10 @@ Partial Public Class FormPrincipal
                 ' the first copy.
                 Call CREER_DOSSIER(DESTIX, CLOUDX, ENCRYPX)
             End If
-            CONTA_FILES = CONTA_FILES + 1
+            Err.Clear()
             File.Copy(FILEDESTI2, FILEDESTI) 'copio directori destí
+            If Err.Number <> 0 Then GoTo errorcopia
+            CONTA_FILES = CONTA_FILES + 1
             If CLOUDX = "S" Then
                 Dim FILE_EXTCLOUD2
                 FILE_EXTCLOUD2 = DESTIX & "Cloud\" & LONGITUD
@@ -243,6 +241,10 @@ Partial Public Class FormPrincipal
                     File.Copy(FILEDESTI2, FILEDESTI_ENCRIP)
                 End If
             End If
+            GoTo seguireixgavant
+errorcopia:
+            Call HISTORIC("B", "ERROR COPY FILE: " & FILEDESTI2 & " " & Err.Description)
+            Call VERIFICAR_ERRORES_A_INFORMAR("WWARBB", "S")
 seguireixgavant:
         Next i
         SUMA_MB = SUMA_TAM_FILE / 1024

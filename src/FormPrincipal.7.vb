@@ -202,8 +202,8 @@ DESPUES_PROCESO:
         sw.Close()
     End Sub
     ''' <summary>
-    ''' Appends each non-blank line other than "X", decrypted, to List_From. The reader is opened
-    ''' outside the Try, so a missing xfrom.dll throws to the caller.
+    ''' Appends each non-blank line other than "X", decrypted, to List_From. A missing xfrom.dll
+    ''' adds nothing.
     ''' </summary>
     Sub LEER_CONFIG_CARPETAS(COPYACTIVA)
         Dim TEXTOX As String
@@ -211,6 +211,7 @@ DESPUES_PROCESO:
         Dim CLAUDIX
         Dim LLAVEX As Integer
         Dim DEST = "C:\Belvotia\Lorrevik\B\config\" & COPYACTIVA & "\xfrom.dll"
+        If File.Exists(DEST) = False Then Exit Sub
         TEXTOX = DEST
         Dim myStreaM As StreamReader = New StreamReader(TEXTOX)
         Try
@@ -240,7 +241,6 @@ DESPUES_PROCESO:
         Dim CARPETA
         Dim DEST = "C:\Belvotia\Lorrevik\B\config\" & COPYACTIVA & "\xto.dll"
         TEXTOX = DEST
-        Dim myStreaM As StreamReader = New StreamReader(TEXTOX)
         Z_DESTINATION1.Text = ""
         Z_COPIES1.Text = ""
         Z_ENCRYPT1.Text = ""
@@ -275,6 +275,9 @@ DESPUES_PROCESO:
         destino3dia5.Checked = False
         destino3dia6.Checked = False
         destino3dia7.Checked = False
+        ' A missing xto.dll leaves every destination empty, so the job is not run.
+        If File.Exists(DEST) = False Then Exit Sub
+        Dim myStreaM As StreamReader = New StreamReader(TEXTOX)
         Dim LLAVEX
         LLAVEX = 0
         Try

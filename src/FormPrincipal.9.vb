@@ -330,6 +330,7 @@ SALTA:
     End Sub
     Sub CREAR_FICHERO_LOG_DESTINO(DESTI)
         If DESTI = "" Then Exit Sub
+        If DESTI = "X" Then Exit Sub
         ' The file name is appended with no separator, so DESTI must end in "\".
         Dim ARXIU = DESTI & "BelvotiaBackup.dll"
         If System.IO.File.Exists(ARXIU) Then

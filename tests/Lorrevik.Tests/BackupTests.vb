@@ -87,6 +87,28 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub RunNow_PassesOverAJobWithoutFilesAndAMissingSource_AndKeepsACopyItCannotReplace()
+        Dim form = StartJob(dest:="001;N;S;S;S;S;S;S;S;E:\Bk\;")
+        File.WriteAllLines(Cfg & "copies.dll", {Enc("JOB0002_10:30"), Enc("JOB0001_10:30")})
+        File.WriteAllLines(Cfg & "JOB0001\xfrom.dll", {Enc("C:\Gone\"), Enc("C:\Data\")})
+        form.LISTAR_ESPECIFICACIONES_BACKUP365()
+        Raise(form.O_HACERCOPIAAHORA)
+        Assert.Equal("a", File.ReadAllText("E:\Bk\Copy\Data\/a.txt"))
+        Assert.False(File.Exists("E:\Bk\BelvotiaBackup.dll"))
+
+        ' A changed source that is locked: the copy already made stays, and the failure is logged.
+        File.WriteAllText("C:\Data\/a.txt", "a2")
+        File.SetLastWriteTime("C:\Data\/a.txt", New Date(2024, 2, 3, 4, 5, 6))
+        Using File.Open("C:\Data\/a.txt", FileMode.Open, FileAccess.Read, FileShare.None)
+            Raise(form.O_HACERCOPIAAHORA)
+        End Using
+        Assert.Equal("a", File.ReadAllText("E:\Bk\Copy\Data\/a.txt"))
+        Assert.Contains("ERROR COPY FILE: C:\Data\/a.txt", DayLog("B"))
+        Assert.Contains("NEW FILES: 0", DayLog("B"))
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub RunNow_WithEncryptionS_StoresTheExtensionEncodedPlusDll()
         Dim form = StartJob(dest:="001;S;S;S;S;S;S;S;S;E:\Bk\;")
         Raise(form.O_HACERCOPIAAHORA)
