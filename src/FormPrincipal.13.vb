@@ -285,10 +285,12 @@ Partial Public Class FormPrincipal
         Dim XHOST, FICHEIRO
         XHOST = "C:\Windows\System32\drivers\etc\hosts365"
         FICHEIRO = XHOST
+        ' With no hosts365 yet, the batch first copies the hosts file there, before the lines
+        ' below overwrite it.
         If Not File.Exists(FICHEIRO) Then
             List_Comandos.Items.Clear()
-            XCMD = "xcopy C:\Windows\System32\drivers\etc\hosts C:\Windows\System32\drivers\etc\hosts365 /y" : List_Comandos.Items.Add(XCMD)
-            XCMD = "mkdir C:\Windows\System32\drivers\etc\hosts\s365\" : List_Comandos.Items.Add(XCMD)
+            XCMD = "xcopy C:\Windows\System32\drivers\etc\hosts C:\Windows\System32\drivers\etc\hosts365 /y" : CREAR_BAT(PROG, XCMD)
+            XCMD = "mkdir C:\Windows\System32\drivers\etc\hosts\s365\" : CREAR_BAT(PROG, XCMD)
         End If
 
         If TIPUS = "L" Then

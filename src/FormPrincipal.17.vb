@@ -5,8 +5,8 @@ Partial Public Class FormPrincipal
 
     ''' <summary>
     ''' Builds the host grid. TIPUSSCAN "R" traces only hosts already in the ARP list. Otherwise
-    ''' whole subnets are swept: TIPOSCAN 1 sweeps one, above 1 sweeps that many, and 0 or less
-    ''' sweeps from the first prefix found to the last.
+    ''' whole subnets of this machine's first two octets are swept: TIPOSCAN 1 sweeps one, above 1
+    ''' sweeps that many, and 0 or less sweeps from the lowest prefix found to the highest.
     ''' </summary>
     Public Sub CREAR_ESQUEMA_RED(ByVal TIPOSCAN As Integer, ByVal TIPUSSCAN As String)
         ' Any failing step is skipped and the scan carries on, so a missing output file or a bad
@@ -132,6 +132,8 @@ Partial Public Class FormPrincipal
                     ListBoxIPMask.Refresh()
                     XID = InStrRev(ID_IP, ".")
                     MASCARA = Mid(ID_IP, 1, XID - 1)
+                    ' Only prefixes in this machine's first two octets can be swept.
+                    If Mid(MASCARA, 1, InStrRev(MASCARA, ".")) <> Mid(RED, 1, InStrRev(RED, ".")) Then GoTo SALIR
                     NUM = ListBoxIPMask.Items.Count
                     If NUM = 0 Then
                     Else
@@ -150,7 +152,8 @@ SALIR:
             ' its own subnet is swept.
             NUM = ListBoxIPMask.Items.Count
             If NUM > 0 Then
-                ' First and last in list order, not in numeric order.
+                ' First and last in list order. For TIPOSCAN 0 or less, the loop below widens them
+                ' to the lowest and the highest.
                 IP_MIN = ListBoxIPMask.Items.Item(0)
                 IP_MAX = ListBoxIPMask.Items.Item(NUM - 1)
             End If
@@ -167,6 +170,14 @@ SALIR:
             XID = InStrRev(IP_MAX, ".")
             IP_MAX = Mid(IP_MAX, XID + 1, Len(IP_MAX) - XID)
             IP_MAX = IP_MAX * 100 / 100
+            If TIPOSCAN < 1 Then
+                For r = 0 To NUM - 1
+                    BASE = ListBoxIPMask.Items.Item(r)
+                    BASE = Mid(BASE, InStrRev(BASE, ".") + 1) * 100 / 100
+                    If BASE < IP_MIN Then IP_MIN = BASE
+                    If BASE > IP_MAX Then IP_MAX = BASE
+                Next
+            End If
 
             If TIPOSCAN = 1 Then
                 IP_MAX = IP_MIN

@@ -234,6 +234,8 @@ salir:
 
         ' Iniciar el proceso
         proceso.Start()
+        ' Nothing is typed in: a command that asks for input reads the end of it and goes on.
+        proceso.StandardInput.Close()
 
         ' Leer la salida del comando
         Dim salida As String = proceso.StandardOutput.ReadToEnd()
@@ -265,7 +267,7 @@ salir:
 
         Try
             ' Agregar la línea al archivo hosts (puede requerir privilegios de administrador)
-            File.AppendAllText(hostsFilePath, lineToAdd)
+            File.AppendAllText(hostsFilePath, vbCrLf & lineToAdd & vbCrLf)
             Console.WriteLine("Línea agregada con éxito.")
         Catch ex As Exception
             Console.WriteLine($"Error al intentar modificar el archivo hosts: {ex.Message}")

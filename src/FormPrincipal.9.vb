@@ -14,7 +14,7 @@ Partial Public Class FormPrincipal
         Dim ARXIUCONNEXIO As String = "C:\Belvotia\Lorrevik\F\config\xtimes.dll"
         If TIPUS = "VACIO" And TEXTE <> "" Then
             If Strings.Left(TEXTE, 5) = "00H00" Then 'nova configuracio
-                Kill(ARXIUCONNEXIO)
+                If System.IO.File.Exists(ARXIUCONNEXIO) Then Kill(ARXIUCONNEXIO)
                 List_perso.Items.Clear()
             End If
         End If

@@ -118,6 +118,9 @@ Public Class FirewallTests
         Assert.Contains("netsh interface ipv4 add dns name=""Ethernet"" 8.8.4.4 index=2 validate=no", log)
         Assert.Contains("@echo 127.0.0.1       localhost > C:\Windows\System32\drivers\etc\hosts", log)
         Assert.Contains("@echo 127.0.0.1       blocked.example >> C:\Windows\System32\drivers\etc\hosts", log)
+        ' With no hosts365 yet, the hosts file is copied there before it is overwritten.
+        Dim backup = log.IndexOf("xcopy C:\Windows\System32\drivers\etc\hosts C:\Windows\System32\drivers\etc\hosts365 /y")
+        Assert.InRange(backup, 0, log.IndexOf("localhost > C:\Windows\System32\drivers\etc\hosts"))
         form.VERIFICAR_FIREWALL()
         Assert.Equal(log, StubLog())
         Assert.True(form.TimerFirewall.Enabled)
@@ -128,6 +131,13 @@ Public Class FirewallTests
         form.Z_DNS2.Text = "8.8.4.4" : form.C_TIPO.Text = "DHCP" : form.TimerFirewall.Enabled = True
         form.VERIFICAR_FIREWALL()
         Assert.False(form.TimerFirewall.Enabled)
+
+        ' An entry added straight to a hosts file that does not end in a line break gets a line of its own.
+        File.WriteAllText("C:\Windows\System32\drivers\etc\hosts", "127.0.0.1       localhost")
+        form.Maincanvi()
+        form.Maincanvi()
+        Assert.Equal({"127.0.0.1       localhost", "127.0.0.1       hola", "127.0.0.1       hola"},
+                     File.ReadAllLines("C:\Windows\System32\drivers\etc\hosts").Where(Function(l) l <> ""))
         Assert.Equal(log, StubLog())
     End Sub
 
@@ -180,6 +190,24 @@ Public Class FirewallTests
         Dim rows = form.Grid_ips.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", {0, 1, 2, 4}.Select(Function(c) r.Cells(c).Value))).ToArray()
         Assert.Equal({"192.168.1.50|PC-01|00-1A-2B-3C-4D-5E|Ok", "192.168.1.1|router.lan|00-11-22-33-44-55|Ok",
                       "192.168.1.20|PC-02|AA-BB-CC-DD-EE-FF|Ok", "192.168.1.255||FF-FF-FF-FF-FF-FF|Ok"}, rows)
+    End Sub
+
+    ' Takes about 41 s: two subnets of 255 hosts, 10 s each.
+    <Fact>
+    Public Sub NetworkSweep_RunsFromTheLowestToTheHighestSubnetOfThisNetwork()
+        Dim form = NewForm()
+        form.Z_IP.Text = "192.168.1.50"
+        form.C_NETWORKS.Text = "Ethernet"
+        File.WriteAllLines("C:\Belvotia\Lorrevik\R\bat\macini.dll", {"Ethernet        Intel(R) Ethern 00-1a-2b-3c-4d-5e   \Device\Tcpip_{0F1E2D3C}"})
+        File.WriteAllLines("C:\Belvotia\Lorrevik\R\bat\arpini.dll", {"", "Interfaz: 192.168.1.50 --- 0x4", "  Dirección de Internet          Dirección física      Tipo",
+                   "  192.168.1.1           00-11-22-33-44-55     dinámico",
+                   "  192.168.0.7           aa-bb-cc-dd-ee-ff     dinámico",
+                   "  224.0.0.22            01-00-5e-00-00-16     estático"})
+        form.CREAR_ESQUEMA_RED(0, "E")
+        Dim swept = Directory.GetFiles(".", "C:\Belvotia\Lorrevik\R\bat\R365tracer_*.bat").Select(Function(f) Path.GetFileName(f)).ToList()
+        Assert.Equal(510, swept.Count)
+        Assert.Contains("C:\Belvotia\Lorrevik\R\bat\R365tracer_192.168.0.254.bat", swept)
+        Assert.Contains("C:\Belvotia\Lorrevik\R\bat\R365tracer_192.168.1.0.bat", swept)
     End Sub
 
     <Fact>

@@ -196,6 +196,10 @@ Public Class WebModuleTests
         form.CREAR_FICHERO_ACTUALIZACION_WEB()
         Assert.Equal({"WNEW00;x", "WPROGS;Zoom;5.0;5.1;E"}, Sent(form))
         Assert.Equal(0, form.ListBoxChange.Items.Count)
+
+        ' A new schedule from the web may come before any schedule file exists.
+        form.ACTUALIZAR_INFO_RECIBIDA("FHOR00;00H00;1;1;1;1;1;1;1;")
+        Assert.Equal({"00H00;1;1;1;1;1;1;1"}, File.ReadAllLines("C:\Belvotia\Lorrevik\F\config\xtimes.dll").Select(Function(l) CStr(ModulEncrypt.DESENCRYPTACIO(l))))
     End Sub
 
     ' ---------------------------------------------------------------- J18
