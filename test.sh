@@ -17,5 +17,7 @@ status=0
 xvfb-run -a mono "$runner" tests/Lorrevik.Tests/bin/Debug/net48/Lorrevik.Tests.dll -noappdomain "$@" | tee "$out" || status=$?
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' "$out" |
   awk '{ print "tests: " ($1 - $2 - $3 - $4) " passed, " ($2 + $3) " failed, " $4 " skipped" }'
+# A test run that ends the process (an End statement, say) leaves no summary: that is a failure too.
+grep -q "Total: " "$out" || { echo "tests: the run ended before its summary"; status=1; }
 rm -f "$out"
 exit $status

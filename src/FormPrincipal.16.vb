@@ -394,7 +394,7 @@ BYE:
         TOLOCAT = List_From_Krypto.SelectedIndex
         ZAN001 = InputBox("Eliminar? S/N" & Chr(10) & OBJECTEPROV, "Belvotia 365")
 
-        If ZAN001 = "S" Then
+        If ZAN001 = "S" And TOLOCAT >= 0 Then
             List_From_Krypto.Items.Item(TOLOCAT) = ""
         End If
     End Sub

@@ -116,12 +116,12 @@ Partial Public Class FormPrincipal
                 car = Chr(9)
                 PosCarac = InStr(text1, car)
                 If PosCarac > 0 Then
-                    text = Mid(text1, 1, PosCarac - 15)
+                    text1 = Mid(text1, 1, PosCarac - 1)
                 End If
                 car = "Co., Ltd"
                 PosCarac = InStr(text1, car)
                 If PosCarac > 0 Then
-                    text = Mid(text1, 1, PosCarac - 1)
+                    text1 = Mid(text1, 1, PosCarac - 1)
                 End If
                 text1 = LTrim(RTrim(text1))
                 Dim TEXTE
@@ -144,7 +144,6 @@ salir:
         ToolStripStatusLabel1.Text = ""
         ToolStripProgressBar1.Value = ToolStripProgressBar1.Maximum
         StatusStrip1.Refresh()
-        End
     End Sub
 
     ''' <summary>

@@ -385,12 +385,12 @@ Partial Public Class FormPrincipal
     ''' Column 4 cycles on each click. A winget row (column 5 "Disponible") goes "" → "Disponible" →
     ''' "ACTUALIZAR" → "DESINSTALAR" → "". Other rows toggle between "" and "DESINSTALAR". The first
     ''' test, which checks column 5, must stay ahead of the "" → "DESINSTALAR" test, or winget rows
-    ''' would never offer an update.
+    ''' would never offer an update. A click on the column header (row -1) changes nothing.
     ''' </summary>
     Private Sub DataGridViewProgs_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridViewProgs.CellClick
         Dim COLUMNA = e.ColumnIndex
         Dim FILA = e.RowIndex
-        If COLUMNA = 4 Then
+        If COLUMNA = 4 And FILA >= 0 Then
             If DataGridViewProgs.Item(e.ColumnIndex, e.RowIndex).Value = "" Then
                 If DataGridViewProgs.Item(5, e.RowIndex).Value = "Disponible" Then
                     DataGridViewProgs.Item(e.ColumnIndex, e.RowIndex).Value = "Disponible"

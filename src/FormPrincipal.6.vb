@@ -119,7 +119,7 @@ Partial Public Class FormPrincipal
         End If
 
         If TIPUSFIC = "32sizec" Then 'OK ESPACIO DISCO C GB 
-            If ListBoxHard.Items.Count > 0 Then
+            If ListBoxHard.Items.Count > 1 Then
                 cadena2 = LTrim(RTrim(ListBoxHard.Items(1)))
                 ' Bytes become whole GB: 256060514304 / 1024 / 1024 / 1024 gives 238.47, shown as
                 ' "238".

@@ -51,7 +51,7 @@ Partial Public Class FormPrincipal
             Do
                 TEXTOX = myStreaM.ReadLine
                 If TEXTOX Is Nothing Then LLAVEX -= 1
-                ListBoxHard.Items.Add(TEXTOX)
+                If TEXTOX IsNot Nothing Then ListBoxHard.Items.Add(TEXTOX)
                 ListBoxHard.Refresh()
             Loop Until TEXTOX Is Nothing
             myStreaM.Close()
@@ -78,7 +78,7 @@ Partial Public Class FormPrincipal
             Do
                 TEXTOX = myStreaM.ReadLine
                 If TEXTOX Is Nothing Then LLAVEX -= 1
-                ListBoxHard2.Items.Add(TEXTOX)
+                If TEXTOX IsNot Nothing Then ListBoxHard2.Items.Add(TEXTOX)
                 ListBoxHard2.Refresh()
             Loop Until TEXTOX Is Nothing
             myStreaM.Close()

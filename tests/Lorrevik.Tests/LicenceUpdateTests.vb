@@ -149,6 +149,12 @@ Public Class LicenceUpdateTests
 
         form.LEER_OUI()
         Assert.False(File.Exists("C:\Belvotia\Lorrevik\macs.txt"))
+
+        ' AXRAXOUI keeps only the MA-L rows, and the program goes on afterwards.
+        File.WriteAllLines("C:\Belvotia\Lorrevik\oui.csv", {"Registry,Assignment,Organization Name,Organization Address",
+            "MA-L,00000C,Cisco Systems Inc,170 West Tasman Drive San Jose CA US 95134", "MA-M,1C8259A,Other Corp,Somewhere"})
+        form.LEER_OUI()
+        Assert.Equal({"(""2"",""00-00-0C"",""Cisco Systems Inc""),"}, File.ReadAllLines("C:\Belvotia\Lorrevik\macs.txt"))
     End Sub
 
 End Class

@@ -85,6 +85,8 @@ Public Class ProgramsHardwareTests
             seen.Add(CStr(g.Item(4, row).Value))
         Next
         Assert.Equal({"ACTUALIZAR", "DESINSTALAR", "", "Disponible", "DESINSTALAR", ""}, seen)
+        ' A click on the column header (row -1) changes nothing.
+        CallPrivate(form, "DataGridViewProgs_CellClick", g, New DataGridViewCellEventArgs(4, -1))
 
         CallPrivate(form, "DataGridViewProgs_CellClick", g, New DataGridViewCellEventArgs(4, 0))
         CallPrivate(form, "DataGridViewProgs_CellClick", g, New DataGridViewCellEventArgs(4, 1))
