@@ -155,6 +155,7 @@ Public Class LicenceUpdateTests
             "MA-L,00000C,Cisco Systems Inc,170 West Tasman Drive San Jose CA US 95134", "MA-M,1C8259A,Other Corp,Somewhere"})
         form.LEER_OUI()
         Assert.Equal({"(""2"",""00-00-0C"",""Cisco Systems Inc""),"}, File.ReadAllLines("C:\Belvotia\Lorrevik\macs.txt"))
+        form.Dispose()
     End Sub
 
 End Class
