@@ -21,7 +21,7 @@ Public Class AntiRansomwareTests
     End Function
 
     <Fact>
-    Public Sub J7_SavedSettingsAndFoldersReadBack_AndABlankedFolderIsDropped()
+    Public Sub SavedSettingsAndFoldersReadBack_AndABlankedFolderIsDropped()
         Dim form = NewForm()
         form.Show()
         form.Z_LICENSE.Text = "Licencia Premium"
@@ -52,7 +52,7 @@ Public Class AntiRansomwareTests
     End Sub
 
     <Fact>
-    Public Sub J8_RenamedToRansomExtensions_CountPastTolerance_AndShutDown()
+    Public Sub RenamedToRansomExtensions_CountPastTolerance_AndShutDown()
         Dim form = NewForm()
         form.Z_LICENSE.Text = "Licencia Premium"
         form.RESETEAR_ERRORES_PLATFORM("INICIO", "", "")

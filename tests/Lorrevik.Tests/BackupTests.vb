@@ -1,5 +1,5 @@
 ''' <summary>
-''' J5 backup set-up and J6 backup run. Input is made in the scratch folder the way Mono sees the
+''' Backup set-up and backup run. Input is made in the scratch folder the way Mono sees the
 ''' program's Windows paths: "C:\Data\" is a folder named so, and its subfolder is named "Sub\", so
 ''' that Mono's joined names ("C:\Data\/Sub\/c.txt") split on "\" as the copy code expects.
 ''' </summary>

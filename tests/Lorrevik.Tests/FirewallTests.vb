@@ -25,7 +25,7 @@ Public Class FirewallTests
     End Sub
 
     <Fact>
-    Public Sub J9_SetUp_DefaultSchedule_Levels_Hosts_Network()
+    Public Sub SetUp_DefaultSchedule_Levels_Hosts_Network()
         Using form = NewForm()
             form.Show()
             form.Z_LICENSE.Text = "Licencia Premium"
@@ -102,7 +102,7 @@ Public Class FirewallTests
     End Sub
 
     <Fact>
-    Public Sub J10_Enforcement_AppliesTheSlotOnce_AndStopsWithoutManualNetwork()
+    Public Sub Enforcement_AppliesTheSlotOnce_AndStopsWithoutManualNetwork()
         Dim form = NewForm()
         ManualNetwork(form)
         form.List_perso.Items.Add("blocked.example")
@@ -163,7 +163,7 @@ Public Class FirewallTests
 
     ' Takes about 31 s: CREAR_ESQUEMA_RED sleeps 5+5+10+10+1 s waiting for its batches.
     <Fact>
-    Public Sub J11_NetworkScan_ListsEachArpHostWithMacAndName()
+    Public Sub NetworkScan_ListsEachArpHostWithMacAndName()
         Dim form = NewForm()
         form.Z_NAMEPC.Text = "PC-01"
         form.Z_IP.Text = "192.168.1.50"
@@ -213,7 +213,7 @@ Public Class FirewallTests
     <Fact>
     Public Sub Slot_SameLevelAsAppliedPreviousSlotIsOnlyMarked_OtherLevelIsApplied()
         Dim row = Now.Hour * 2 + Now.Minute \ 30, day = Weekday(Now, FirstDayOfWeek.Monday)
-        If row = 0 Then Return ' 00H00 has no previous slot: always applied (J10)
+        If row = 0 Then Return ' 00H00 has no previous slot: always applied
         Dim form = NewForm()
         ManualNetwork(form)
         Schedule(form, "RELLENADO", 5)

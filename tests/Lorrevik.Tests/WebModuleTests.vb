@@ -1,5 +1,5 @@
 ''' <summary>
-''' J15 (report to the web), J16 (orders from the web) and J18 (ModulEncrypt calls). The WebBrowser
+''' The report to the web, orders from the web and ModulEncrypt calls. The WebBrowser
 ''' sends nothing under Mono: a request is judged by the address left in Z_LINK, an answer is fed
 ''' to ACTUALIZAR_INFO_RECIBIDA as the decoded line LEER_TEXTBOXWEB would hand on.
 ''' </summary>
@@ -39,7 +39,7 @@ Public Class WebModuleTests
         Return Now.ToString("yyyyMMdd")
     End Function
 
-    ' ---------------------------------------------------------------- J15
+    ' ---------------------------------------------------------------- report to the web
 
     <Fact>
     Public Sub Report_SendsOneStagePerTick_ThenStops()
@@ -126,7 +126,7 @@ Public Class WebModuleTests
         Assert.Equal("WDSK08;" & New String("x"c, 40), second.Last())
     End Sub
 
-    ' ---------------------------------------------------------------- J16
+    ' ---------------------------------------------------------------- orders from the web
 
     <Fact>
     Public Sub Orders_RequestAnswersAndBalloons()
@@ -202,7 +202,7 @@ Public Class WebModuleTests
         Assert.Equal({"00H00;1;1;1;1;1;1;1"}, File.ReadAllLines("C:\Belvotia\Lorrevik\F\config\xtimes.dll").Select(Function(l) CStr(ModulEncrypt.DESENCRYPTACIO(l))))
     End Sub
 
-    ' ---------------------------------------------------------------- J18
+    ' ---------------------------------------------------------------- module calls
 
     <Fact>
     Public Sub Module_RoundTripsForAnyKey_AndDeliversAMessageOnce()

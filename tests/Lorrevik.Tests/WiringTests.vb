@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Controls whose handlers had no Handles clause, the web orders' timer, and two slips.</summary>
+''' <summary>The lock, the tiles, the schedule grid, the web orders' timer and the anti-ransomware option.</summary>
 Public Class WiringTests
 
     <Fact>
