@@ -239,7 +239,7 @@ Partial Class FormPrincipal
         Me.COL_Tuesday = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.COL_Wednesday = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.COL_Thursday = New System.Windows.Forms.DataGridViewButtonColumn()
-        Me.COL = New System.Windows.Forms.DataGridViewButtonColumn()
+        Me.COL_Friday = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.COL_Saturday = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.COL_Sunday = New System.Windows.Forms.DataGridViewButtonColumn()
         Me.Label52 = New System.Windows.Forms.Label()

@@ -572,7 +572,7 @@ Partial Class FormPrincipal
         Me.Grid_Hours.AllowUserToResizeRows = False
         Me.Grid_Hours.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.Grid_Hours.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.Grid_Hours.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.COL_Hour, Me.COL_Monday, Me.COL_Tuesday, Me.COL_Wednesday, Me.COL_Thursday, Me.COL, Me.COL_Saturday, Me.COL_Sunday})
+        Me.Grid_Hours.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.COL_Hour, Me.COL_Monday, Me.COL_Tuesday, Me.COL_Wednesday, Me.COL_Thursday, Me.COL_Friday, Me.COL_Saturday, Me.COL_Sunday})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Lucida Sans", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -625,12 +625,12 @@ Partial Class FormPrincipal
         Me.COL_Thursday.Name = "COL_Thursday"
         Me.COL_Thursday.Width = 70
         '
-        'COL
+        'COL_Friday
         '
-        Me.COL.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.COL.HeaderText = "Viernes"
-        Me.COL.Name = "COL"
-        Me.COL.Width = 70
+        Me.COL_Friday.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.COL_Friday.HeaderText = "Viernes"
+        Me.COL_Friday.Name = "COL_Friday"
+        Me.COL_Friday.Width = 70
         '
         'COL_Saturday
         '

@@ -8,11 +8,7 @@ Partial Public Class FormPrincipal
     Friend WithEvents COL_Tuesday As DataGridViewButtonColumn
     Friend WithEvents COL_Wednesday As DataGridViewButtonColumn
     Friend WithEvents COL_Thursday As DataGridViewButtonColumn
-    ''' <summary>
-    ''' This column is named COL, without the day suffix the other button columns carry. Search for
-    ''' it by this name.
-    ''' </summary>
-    Friend WithEvents COL As DataGridViewButtonColumn
+    Friend WithEvents COL_Friday As DataGridViewButtonColumn
     Friend WithEvents COL_Saturday As DataGridViewButtonColumn
     Friend WithEvents COL_Sunday As DataGridViewButtonColumn
     Friend WithEvents Z_URLDOWNLOAD As TextBox
