@@ -5,12 +5,6 @@ Partial Public Class FormPrincipal
     Inherits System.Windows.Forms.Form
 
     Private Sub Grid_Hours_CellContentClick_2(sender As Object, e As DataGridViewCellEventArgs)
-        Dim pctrim
-
-        Dim pencontradoY, pencontradoZ, pencontrado As Boolean
-
-        Dim pcontador As Integer
-
     End Sub
 
     Private Sub BTN_ADDWEBEXCLUDED_Click(sender As Object, e As EventArgs) Handles BTN_ADDWEBEXCLUDED.Click
@@ -103,7 +97,7 @@ Partial Public Class FormPrincipal
     End Sub
 
     Sub LEER_FICHERO_KRYPTO_CONFIG()
-        Dim pfichero, psubtextocrypto As String, pcontador As Integer
+        Dim pfichero, psubtextocrypto As String
         pfichero = "C:\Belvotia\Lorrevik\K\config\K365.dll"
 
         If File.Exists(pfichero) Then
@@ -125,7 +119,6 @@ Partial Public Class FormPrincipal
                 Z_TOLERANCE.Text = DESENCRYPTACIO(psubtextocrypto)
 
                 sr.Close()
-                pcontador = pcontador - 1
 
             Catch ex As Exception
 
@@ -141,7 +134,7 @@ Partial Public Class FormPrincipal
 
     End Sub
     Sub LEER_FICHERO_KRYPTO_CARPETES()
-        Dim pfichero, psubtextocrypto As String, pcontador As Integer, pencriptado As Object
+        Dim pfichero, psubtextocrypto As String, pencriptado As Object
 
         pfichero = "C:\Belvotia\Lorrevik\K\config\K365folders.dll"
 
@@ -156,10 +149,6 @@ Partial Public Class FormPrincipal
 
                     psubtextocrypto = sr.ReadLine()
 
-                    If psubtextocrypto Is Nothing Then
-                        pcontador = pcontador - 1
-                    End If
-
                     pencriptado = DESENCRYPTACIO(psubtextocrypto)
                     ' Entries that decrypt to an empty string are not added.
                     If pencriptado <> "" Then
@@ -170,7 +159,6 @@ Partial Public Class FormPrincipal
                 Loop Until psubtextocrypto Is Nothing
 
                 sr.Close()
-                pcontador = pcontador - 1
 
             Catch ex As Exception
 
@@ -239,7 +227,7 @@ Partial Public Class FormPrincipal
         Dim pcontarecur As Integer
         Z_ENCURS.Text = "Anti-Ransomware..."
 
-        ' The counter restarts at every run, but pbbb is seeded from it for each folder. So the
+        ' The counter restarts at every run, but perrores is seeded from it for each folder. So the
         ' tolerance applies to the total over all watched folders in one run.
         Z_ERRORSKRYPTO.Text = "0"
         L_ACTUALKRYPTO.Text = "Verificación en curso..."
@@ -299,8 +287,8 @@ Partial Public Class FormPrincipal
 
         Dim pminut, pcontador, pencriptado1, pencriptado2, pfile3
 
-        Dim fiofi As Date = Date.Now
-        pminut = Strings.Right("00" & Hour(fiofi), 2) & Strings.Right("00" & Minute(fiofi), 2) & Strings.Right("00" & Second(fiofi), 2)
+        Dim pahora As Date = Date.Now
+        pminut = Strings.Right("00" & Hour(pahora), 2) & Strings.Right("00" & Minute(pahora), 2) & Strings.Right("00" & Second(pahora), 2)
 
         pcontador = ListBox1_Krypto.Items.Count 'files in foldeir
 
@@ -340,7 +328,7 @@ Partial Public Class FormPrincipal
 
         Try
             Using swlog As New StreamWriter(CStr(pencriptado1), False, Encoding.UTF8)
-                swlog.WriteLine(Chr(34) & pfile3 & Chr(34))
+                swlog.WriteLine(ControlChars.Quote & pfile3 & ControlChars.Quote)
                 For k = 0 To pcontador - 1
                     pfile3 = ListBox1_Krypto.Items.Item(k)
                     pfile3 = LTrim(RTrim(pfile3))
@@ -349,7 +337,7 @@ Partial Public Class FormPrincipal
                     pfile3 = Strings.Right(pfile3, Len(pfile3) - Len(CARPETA))
 
                     If pfile3 <> "" Then
-                        swlog.WriteLine(Chr(34) & pfile3 & Chr(34))
+                        swlog.WriteLine(ControlChars.Quote & pfile3 & ControlChars.Quote)
                     End If
 
                 Next
@@ -358,7 +346,7 @@ Partial Public Class FormPrincipal
                 ' has the same count.
                 If pencriptado2 = 1 Then
                     pfile3 = "zzz_.dll"
-                    swlog.WriteLine(Chr(34) & pfile3 & Chr(34))
+                    swlog.WriteLine(ControlChars.Quote & pfile3 & ControlChars.Quote)
                 End If
             End Using
             File.SetAttributes(CStr(pencriptado1), File.GetAttributes(CStr(pencriptado1)) Or FileAttributes.Hidden)
@@ -386,7 +374,7 @@ Partial Public Class FormPrincipal
             Exit Sub
         End If
 
-        Dim psubtextocrypto As String, pcontador As Integer
+        Dim psubtextocrypto As String
 
         Dim sr As New StreamReader(pfichero)
 
@@ -395,10 +383,6 @@ Partial Public Class FormPrincipal
             Do
 
                 psubtextocrypto = sr.ReadLine()
-
-                If psubtextocrypto Is Nothing Then
-                    pcontador = pcontador - 1
-                End If
 
                 ' This strips the surrounding quotes. At end of file ReadLine gives Nothing,
                 ' Strings.Right then gets length -1 and throws, and the Catch is what leaves the
@@ -410,12 +394,9 @@ Partial Public Class FormPrincipal
                 List_From2.Items.Add(vano)
                 List_From2.Refresh()
 
-                pcontador = pcontador + 1
-
             Loop Until psubtextocrypto Is Nothing
 
             sr.Close()
-            pcontador = pcontador - 1
 
         Catch ex As Exception
 
@@ -442,7 +423,7 @@ Partial Public Class FormPrincipal
         End If
 
         ' Multiplying and dividing by 100 turns the label text into a number.
-        Dim pbbb = Z_ERRORSKRYPTO.Text * 100 / 100
+        Dim perrores = Z_ERRORSKRYPTO.Text * 100 / 100
 
         Dim pminutdertot, pencrip1, ppos2, ppos3, pextension, pextension2, pextension3, pcontador2
 
@@ -502,15 +483,15 @@ Partial Public Class FormPrincipal
             ' Exactly one file with the same base name counts as a renamed file. No match (a plain
             ' deletion) or several matches do not count.
             If ListCrypto.Items.Count = 1 Then
-                pbbb = pbbb + 1
-                Z_ERRORSKRYPTO.Text = pbbb
+                perrores = perrores + 1
+                Z_ERRORSKRYPTO.Text = perrores
                 Z_ERRORSKRYPTO.Refresh()
 
                 'añadido para que no aparezca como directorio sospechoso
                 Dim pborrardir = pextension2 & "zzz_.dll"
                 If File.Exists(pborrardir) Then File.Delete(pborrardir)
                 If File.Exists(pborrardir) Then
-                    List_Comandos.Items.Add("DEL " & Chr(34) & pborrardir & Chr(34))
+                    List_Comandos.Items.Add("DEL " & ControlChars.Quote & pborrardir & ControlChars.Quote)
                 End If
                 'FIN ANADIDO
 
@@ -518,7 +499,7 @@ Partial Public Class FormPrincipal
 
                 ' The test is strictly greater. With tolerance 10 the alarm fires on the 11th
                 ' match of the run, and again on every further match.
-                If pbbb > pcontador2 Then
+                If perrores > pcontador2 Then
 
                     'Criptolocker
                     VERIFICAR_ERRORES_A_INFORMAR("WWARKK", "S")

@@ -26,7 +26,7 @@ Partial Public Class FormPrincipal
 
         Z_ENCURS.Text = "Firewall..."
 
-        Dim AHORA, HORA, MINUTO, DIA, HH30, COLOR, CELL, ABIERTO, ABIERTOANTERIOR, COLORACTUAL, NVGR, XCOLOR
+        Dim AHORA, HORA, MINUTO, DIA, HH30, COLOR, CELL, ABIERTO, ABIERTOANTERIOR, COLORACTUAL, NVGR
 
         HORA = Strings.Right("00" & Hour(TimeOfDay), 2)
         MINUTO = Strings.Right("00" & Minute(TimeOfDay), 2)
@@ -82,12 +82,6 @@ Partial Public Class FormPrincipal
             If COLORACTUAL = NVGR And ABIERTOANTERIOR = "." Then
                 Grid_Hours.Item(DIA, COLOR).Value = "."
             Else
-                If COLORACTUAL = 0 Then
-                    XCOLOR = 99
-                Else
-                    XCOLOR = (COLORACTUAL * 100) / 100
-                End If
-
                 CAMBIAR_FIREWALL(COLORACTUAL)
             End If
         End If
@@ -95,12 +89,11 @@ Partial Public Class FormPrincipal
         Z_ENCURS.Text = " "
     End Sub
     Public Sub CAMBIAR_FIREWALL(GLEVEL)
-        Dim XEXE, XBAT, XXBAT, IPGUARDADA1, IPGUARDADA2, FLAGCAMBIO, XCMD
+        Dim XEXE, XBAT, XXBAT, FLAGCAMBIO, XCMD
         XEXE = "T"
         XBAT = "change"
 
         XXBAT = "C:\Belvotia\Lorrevik\" & XBAT & ".bat"
-        Dim XXBATVBS = "C:\Belvotia\Lorrevik\" & XBAT & "v.bat"
 
         ' The batch file is removed first so commands from an earlier run are not run again.
         If File.Exists(XXBAT) Then Kill(XXBAT)
@@ -109,33 +102,23 @@ Partial Public Class FormPrincipal
 
         Dim ID
 
-        Dim LID, LNOM, LTIPUS, LIP, LMASK, LGATE, LDNS1, LDNS2
+        Dim LIP, LMASK, LGATE, LDNS1, LDNS2
         ' With 99 (no matching row) every L value stays "", so each comparison differs and every
         ' command below is issued.
         ID = LEER_FICHERO_IPCONFIG()
 
-        LID = ""
-        LNOM = ""
-        LTIPUS = ""
         LIP = ""
         LMASK = ""
         LGATE = ""
         LDNS1 = ""
         LDNS2 = ""
-        IPGUARDADA1 = ""
-        IPGUARDADA2 = ""
 
         If ID <> 99 Then
-            LID = Grid_Redes.Item(0, ID).Value
-            LNOM = Grid_Redes.Item(1, ID).Value
-            LTIPUS = Grid_Redes.Item(2, ID).Value
-            IPGUARDADA1 = Grid_Redes.Item(3, ID).Value
             LIP = Grid_Redes.Item(4, ID).Value
             LMASK = Grid_Redes.Item(5, ID).Value
             LGATE = Grid_Redes.Item(6, ID).Value
             LDNS1 = Grid_Redes.Item(7, ID).Value
             LDNS2 = Grid_Redes.Item(8, ID).Value
-            IPGUARDADA2 = Grid_Redes.Item(9, ID).Value
         End If
 
 
@@ -152,7 +135,7 @@ Partial Public Class FormPrincipal
             If LMASK <> "255.255.255.0" Then FLAGCAMBIO = 1
             If LGATE <> "1.1.1.1" Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
-                XCMD = "netsh interface ipv4 set address name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static 1.1.1.1 mask=255.255.255.0 gateway=1.1.1.1"
+                XCMD = "netsh interface ipv4 set address name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static 1.1.1.1 mask=255.255.255.0 gateway=1.1.1.1"
                 CREAR_BAT(XXBAT, XCMD)
                 LLAMAR_BATMAN_X(XEXE, XBAT)
             End If
@@ -165,7 +148,7 @@ Partial Public Class FormPrincipal
             ' adapter's own address.
             If LGATE <> Z_IP.Text Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
-                XCMD = "netsh interface ipv4 set address name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_IP.Text & ""
+                XCMD = "netsh interface ipv4 set address name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_IP.Text & ""
                 CREAR_BAT(XXBAT, XCMD)
                 LLAMAR_BATMAN_X(XEXE, XBAT)
             End If
@@ -176,7 +159,7 @@ Partial Public Class FormPrincipal
             If LMASK <> Z_MASK.Text Then FLAGCAMBIO = 1
             If LGATE <> Z_GATEWAY.Text Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
-                XCMD = "netsh interface ipv4 set address name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_GATEWAY.Text & ""
+                XCMD = "netsh interface ipv4 set address name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_GATEWAY.Text & ""
                 CREAR_BAT(XXBAT, XCMD)
                 LLAMAR_BATMAN_X(XEXE, XBAT)
             End If
@@ -187,10 +170,10 @@ Partial Public Class FormPrincipal
                 ' "set dns ... static" replaces the server list with one entry, and "add dns ...
                 ' index=2" then appends the second. validate=no makes netsh skip its check of the
                 ' server.
-                XCMD = "netsh interface ipv4 set dns name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static " & Z_DNS1.Text & " validate=no"
+                XCMD = "netsh interface ipv4 set dns name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static " & Z_DNS1.Text & " validate=no"
                 CREAR_BAT(XXBAT, XCMD)
 
-                XCMD = "netsh interface ipv4 add dns name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " " & Z_DNS2.Text & " index=2 validate=no"
+                XCMD = "netsh interface ipv4 add dns name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " " & Z_DNS2.Text & " index=2 validate=no"
                 CREAR_BAT(XXBAT, XCMD)
 
                 LLAMAR_BATMAN_X(XEXE, XBAT)
@@ -207,7 +190,7 @@ Partial Public Class FormPrincipal
             If LMASK <> Z_MASK.Text Then FLAGCAMBIO = 1
             If LGATE <> Z_GATEWAY.Text Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
-                XCMD = "netsh interface ipv4 set address name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_GATEWAY.Text & ""
+                XCMD = "netsh interface ipv4 set address name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_GATEWAY.Text & ""
                 CREAR_BAT(XXBAT, XCMD)
                 LLAMAR_BATMAN_X(XEXE, XBAT)
             End If
@@ -217,10 +200,10 @@ Partial Public Class FormPrincipal
             If LDNS2 <> "1.0.0.3" Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
 
-                XCMD = "netsh interface ipv4 set dns name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static 1.1.1.3 validate=no"
+                XCMD = "netsh interface ipv4 set dns name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static 1.1.1.3 validate=no"
                 CREAR_BAT(XXBAT, XCMD)
 
-                XCMD = "netsh interface ipv4 add dns name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " 1.0.0.3 index=2 validate=no"
+                XCMD = "netsh interface ipv4 add dns name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " 1.0.0.3 index=2 validate=no"
                 CREAR_BAT(XXBAT, XCMD)
 
                 LLAMAR_BATMAN_X(XEXE, XBAT)
@@ -234,7 +217,7 @@ Partial Public Class FormPrincipal
             If LMASK <> Z_MASK.Text Then FLAGCAMBIO = 1
             If LGATE <> Z_GATEWAY.Text Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
-                XCMD = "netsh interface ipv4 set address name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_GATEWAY.Text & ""
+                XCMD = "netsh interface ipv4 set address name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static " & Z_IP.Text & " mask=" & Z_MASK.Text & " gateway=" & Z_GATEWAY.Text & ""
                 CREAR_BAT(XXBAT, XCMD)
                 LLAMAR_BATMAN_X(XEXE, XBAT)
             End If
@@ -242,10 +225,10 @@ Partial Public Class FormPrincipal
             FLAGCAMBIO = 0 : If LDNS1 <> Z_DNS1.Text Then FLAGCAMBIO = 1 'Rojo
             If LDNS2 <> Z_DNS2.Text Then FLAGCAMBIO = 1
             If FLAGCAMBIO = 1 Then
-                XCMD = "netsh interface ipv4 set dns name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " static " & Z_DNS1.Text & " validate=no"
+                XCMD = "netsh interface ipv4 set dns name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " static " & Z_DNS1.Text & " validate=no"
                 CREAR_BAT(XXBAT, XCMD)
 
-                XCMD = "netsh interface ipv4 add dns name=" & CHR(34) & C_NETWORKS.Text & CHR(34) & " " & Z_DNS2.Text & " index=2 validate=no"
+                XCMD = "netsh interface ipv4 add dns name=" & ControlChars.Quote & C_NETWORKS.Text & ControlChars.Quote & " " & Z_DNS2.Text & " index=2 validate=no"
                 CREAR_BAT(XXBAT, XCMD)
 
                 LLAMAR_BATMAN_X(XEXE, XBAT)

@@ -3,8 +3,7 @@ Partial Public Class FormPrincipal
 
     Sub ALERTAMAXIMASHUTDOWN(TIPUS)
 
-        Dim TXT, TXT2, i, i2 As Object
-        Dim ADAPTER As String
+        Dim TXT2, i, i2 As Object
 
 
         If TIPUS = "K" Then
@@ -12,7 +11,7 @@ Partial Public Class FormPrincipal
             i = C_NETWORKS.Items.Count
             If i > 0 Then
                 For i2 = 0 To i - 1
-                    TXT2 = "netsh interface set interface name=" & Chr(34) & C_NETWORKS.Items.Item(i2) & Chr(34) & " admin=disabled"
+                    TXT2 = "netsh interface set interface name=" & ControlChars.Quote & C_NETWORKS.Items.Item(i2) & ControlChars.Quote & " admin=disabled"
                     List_Comandos.Items.Add(TXT2)
                 Next i2
                 CREAR_BAT_PROG(1, "99")
@@ -356,11 +355,11 @@ SALIR2:
             Kill(OUTFILE2)
         End If
 
-        NOMBREPROG = Replace(Replace(NOMBREPROG & "", Chr(34), ""), "%", "%%")
+        NOMBREPROG = Replace(Replace(NOMBREPROG & "", ControlChars.Quote, ""), "%", "%%")
 
         WEBCODE = ""
-        If ACCION = "D" Then WEBCODE = "winget uninstall --name " & Chr(34) & NOMBREPROG & Chr(34) & " --silent"
-        If ACCION = "A" Then WEBCODE = "winget update --name " & Chr(34) & NOMBREPROG & Chr(34) & " --silent"
+        If ACCION = "D" Then WEBCODE = "winget uninstall --name " & ControlChars.Quote & NOMBREPROG & ControlChars.Quote & " --silent"
+        If ACCION = "A" Then WEBCODE = "winget update --name " & ControlChars.Quote & NOMBREPROG & ControlChars.Quote & " --silent"
         If ACCION = "X" Then Exit Sub
 
         CREAR_BAT(OUTFILE2, WEBCODE)
