@@ -15,7 +15,6 @@ Partial Public Class FormPrincipal
         Dim MTOT = List_Copys.Items.Count
         Call HISTORIC("B", "SAVE CONFIGURATION:" & MCOPIA & " FOLDERS:" & MTOT)
 
-        Dim COPIA = "C:\Belvotia\Lorrevik\B\config\copies.dll"
         Dim COPIAX = "C:\Belvotia\Lorrevik\B\config\copies2.dll"
 
         ' The writer below opens in append mode, so the old temporary file is deleted first;

@@ -41,7 +41,6 @@ Partial Public Class FormPrincipal
     ''' </summary>
     Sub LEER_FICHERO_HARDWARE(FIC)
         Dim TEXTOX As String
-        Dim LLAVEX As Integer
         ListBoxHard.Items.Clear()
         ListBoxHard.Refresh()
         If File.Exists(FIC) = False Then Exit Sub
@@ -50,12 +49,10 @@ Partial Public Class FormPrincipal
         Try
             Do
                 TEXTOX = myStreaM.ReadLine
-                If TEXTOX Is Nothing Then LLAVEX -= 1
                 If TEXTOX IsNot Nothing Then ListBoxHard.Items.Add(TEXTOX)
                 ListBoxHard.Refresh()
             Loop Until TEXTOX Is Nothing
             myStreaM.Close()
-            LLAVEX -= 1
         Catch ex As Exception
         End Try
         myStreaM.Close()
@@ -68,7 +65,6 @@ Partial Public Class FormPrincipal
     ''' </summary>
     Sub LEER_FICHERO_HARDWARE2(FIC)
         Dim TEXTOX As String
-        Dim LLAVEX As Integer
         ListBoxHard2.Items.Clear()
         ListBoxHard2.Refresh()
         If File.Exists(FIC) = False Then Exit Sub
@@ -77,12 +73,10 @@ Partial Public Class FormPrincipal
         Try
             Do
                 TEXTOX = myStreaM.ReadLine
-                If TEXTOX Is Nothing Then LLAVEX -= 1
                 If TEXTOX IsNot Nothing Then ListBoxHard2.Items.Add(TEXTOX)
                 ListBoxHard2.Refresh()
             Loop Until TEXTOX Is Nothing
             myStreaM.Close()
-            LLAVEX -= 1
         Catch ex As Exception
         End Try
         myStreaM.Close()
@@ -139,8 +133,6 @@ Partial Public Class FormPrincipal
         ' entry.
         HORA_COPY = Strings.Right("00" & Hour(TimeOfDay), 2)
         MINUTO_COPY = Strings.Right("00" & Minute(TimeOfDay), 2)
-        Dim DIASEMANA
-        DIASEMANA = Weekday(Date.Now, vbMonday)
         For I As Integer = 0 To List_Copys.Items.Count - 1
             FECHA_LAST_OPEN = List_Copys.Items.Item(I)
             If Len(FECHA_LAST_OPEN) < 5 Then Continue For
@@ -188,7 +180,6 @@ DESPUES_PROCESO:
     ''' </summary>
     Sub CREAR_FITXERFINAL()
         Dim DEST As String
-        Dim DATAHORA As DateTime = DateTime.Now
         Dim FILEX2
         DEST = "C:\Belvotia\Lorrevik\B\config\" & COPYACTIVA & "\last.dll"
         FILEX2 = Dir(DEST)
@@ -209,7 +200,6 @@ DESPUES_PROCESO:
         Dim TEXTOX As String
         If COPYACTIVA = "" Then Exit Sub
         Dim CLAUDIX
-        Dim LLAVEX As Integer
         Dim DEST = "C:\Belvotia\Lorrevik\B\config\" & COPYACTIVA & "\xfrom.dll"
         If File.Exists(DEST) = False Then Exit Sub
         TEXTOX = DEST
@@ -217,7 +207,6 @@ DESPUES_PROCESO:
         Try
             Do
                 TEXTOX = myStreaM.ReadLine
-                If TEXTOX Is Nothing Then LLAVEX -= 1
                 If TEXTOX <> "" Then
                     If TEXTOX <> "X" Then
                         CLAUDIX = DESENCRYPTACIO(TEXTOX)
@@ -225,10 +214,8 @@ DESPUES_PROCESO:
                         List_From.Refresh()
                     End If
                 End If
-                LLAVEX += 1
             Loop Until TEXTOX Is Nothing
             myStreaM.Close()
-            LLAVEX -= 1
         Catch ex As Exception
         End Try
         myStreaM.Close()
@@ -380,7 +367,6 @@ DESPUES_PROCESO:
     End Sub
 
     Sub LISTAR_ESPECIFICACIONES_LORREVIK()
-        Dim usuarioActual = System.Security.Principal.WindowsIdentity.GetCurrent
         ' From here on VERIFICAR_HORA_COPIA runs a job only at its exact hour and minute.
         VERIFICAR = 1
         LICVERIFICAR = 0
@@ -432,10 +418,8 @@ DESPUES_PROCESO:
     ''' ListBoxHard, so each interpretation sees only its own file.
     ''' </summary>
     Sub VERIFICAR_USUARIO_ACTIVO()
-        Dim respuesta = 0
         On Error Resume Next
         Dim usuariowindows As String = System.Environment.GetEnvironmentVariable("USERNAME")
-        Dim BUSCAIDus
         Z_USUARIOWINDOWS.Text = usuariowindows
         LEER_FICHERO_HARDWARE("C:\Belvotia\Lorrevik\I\bat\11name.dll")
         INTERPRETAR_FICHERO_HARDWARE("11name")

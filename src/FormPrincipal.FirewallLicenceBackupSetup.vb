@@ -10,7 +10,6 @@ Partial Public Class FormPrincipal
     ''' </summary>
     Sub CREAR_FICHERO_FIREWALL(ByVal TIPUS, ByVal TEXTE)
         Dim X, Y As Object
-        Dim D As Date = Now()
         Dim ARXIUCONNEXIO As String = "C:\Belvotia\Lorrevik\F\config\xtimes.dll"
         If TIPUS = "VACIO" And TEXTE <> "" Then
             If Strings.Left(TEXTE, 5) = "00H00" Then 'nova configuracio
@@ -53,7 +52,7 @@ Partial Public Class FormPrincipal
     End Sub
 
     Sub CREAR_FICHERO_FIREWALL_IP() 'IP
-        Dim X, I As Object
+        Dim X As Object
         Dim ARXIUXIP As String = "C:\Belvotia\Lorrevik\F\config\xip.dll"
         ' The writer opens in append mode, so the old file is deleted first to keep only one set
         ' of seven lines.
@@ -99,8 +98,6 @@ Partial Public Class FormPrincipal
     Sub CREAR_FICHERO_FIREWALLHOSTS()
         Dim X, I As Object
         Dim LENS = List_perso.Items.Count
-        Dim CONTAD = 0
-        Dim D As Date = Now()
         Dim ARXIUCONNEXIO As String = "C:\Belvotia\Lorrevik\F\config\xhosts.dll"
         ' The file is recreated on every save. Blank List_perso entries are not written.
         If System.IO.File.Exists(ARXIUCONNEXIO) Then
@@ -399,7 +396,6 @@ SALTA:
     End Sub
     Private Sub O_DELETEPATH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles O_DELETEPATH.Click
         If List_From.SelectedItem <> "" Then
-            Dim COPYINFO = List_From.SelectedItem
             Dim COPYINDEX = List_From.SelectedIndex
             ' The entry is blanked rather than removed, so the remaining items keep their
             ' positions.

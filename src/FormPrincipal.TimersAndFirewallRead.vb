@@ -68,7 +68,6 @@ Partial Public Class FormPrincipal
         ' LEER_FICHERO_IPCONFIG, because that one matches against C_NETWORKS and reads nothing
         ' when it is empty.
         On Error Resume Next
-        Dim WI = System.Security.Principal.WindowsIdentity.GetCurrent
 
         LEER_FICHERO_FIREWALL()
         LEER_FICHERO_XNETSH()
@@ -332,8 +331,6 @@ Final2:
         Dim XDES3
 
         Dim myfile3 As New System.IO.StreamReader(CFILE) '..leemos el fichero
-        Dim CTRF As Integer
-        CTRF = 0
 
         C_NETWORKS.Items.Clear()
 
@@ -343,10 +340,6 @@ Inici3:
 
             Do
                 CFILE = myfile3.ReadLine()
-
-                If CFILE Is Nothing Then
-                    CTRF = CTRF - 1
-                End If
 
                 ' Fixed columns of the saved interface listing: state in 1-10, connection state in
                 ' 16-24, name in 48-87. Only interfaces that are both "Habilitado" and "Conectado"
@@ -360,12 +353,9 @@ Inici3:
                 C_NETWORKS.Items.Add(XDES3)
 
 Proseguir3:
-                CTRF = CTRF + 1
             Loop Until CFILE Is Nothing
 
             myfile3.Close()
-
-            CTRF = CTRF - 1
 
 Finals3:
 
@@ -472,9 +462,6 @@ Final3:
 
 
     Sub LEER_FICHERO_FIREWALLHOSTS()
-        Dim CTRF As Integer
-        Dim hosts = "C:\Windows\System32\drivers\etc\hosts"
-        Dim hosts365 = "C:\Windows\System32\drivers\etc\hosts365"
         Dim CFILE = "C:\Belvotia\Lorrevik\F\config\xhosts.dll"
         ToolStripStatusLabel1.Text = "Firewall365..."
         ToolStripProgressBar1.Value = 0
@@ -501,7 +488,6 @@ Inici3:
                 CFILE = myfile3.ReadLine()
 
                 If CFILE Is Nothing Then
-                    CTRF = CTRF - 1
                     GoTo Final3
                 End If
 
@@ -515,8 +501,6 @@ Inici3:
                 End If
 
                 List_perso.Refresh()
-
-                CTRF = CTRF + 1
 
 Proseguir3:
             Loop Until CFILE Is Nothing
@@ -541,7 +525,6 @@ Final3:
         Dim xSTART
         Dim XDES
         Dim XEND
-        Dim B1
 
         Grid_Hours.Rows.Clear()
         xSTART = 0
@@ -549,8 +532,6 @@ Final3:
         Grid_Hours.Rows.Add(48)
         Grid_Hours.Update()
         Grid_Hours.Refresh()
-
-        B1 = 11
 
         ' Builds 48 half-hour rows, 00H00 to 23H30. For example, I = 9 and J = 1 gives "09H30".
         For I = 0 To 23
@@ -568,8 +549,6 @@ Final3:
                 xSTART = xSTART + 1
             Next
         Next
-
-        B1 = 0
     End Sub
 
     ''' <summary>

@@ -65,11 +65,9 @@ Partial Public Class FormPrincipal
             Z1 = DataGridViewHardware.Item(1, Z01).Value
             Dim Z1W As Object
             Z1W = DataGridViewHardware.Item(3, Z01).Value
-            Dim Z2 As Object
-            Z2 = Z1W
             ' Column 1 holds the current value and column 3 the last value sent. Only rows where
             ' they differ are sent, and column 3 is then updated so the row is not sent again.
-            If Z1 = Z2 Then Continue For
+            If Z1 = Z1W Then Continue For
             Dim zzzz1z As Object = z030 & ";"
             Dim zzzz1x As Object = Z1
             ' Values that contain a backslash go through TRATAR_ESLACH before encryption.
