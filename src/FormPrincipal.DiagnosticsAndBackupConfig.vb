@@ -109,7 +109,7 @@ Partial Public Class FormPrincipal
     ''' Hides to the tray instead of closing. The icon is shown first, so the window stays reachable
     ''' by double-clicking it or through AbrirToolStripMenuItem.
     ''' </summary>
-    Private Sub CerrarLorrevikToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Z_LICBARRA.Click
+    Private Sub Z_LICBARRA_Click(sender As Object, e As EventArgs) Handles Z_LICBARRA.Click
         NotifyIcon1.Visible = True
         Me.Visible = False
     End Sub
