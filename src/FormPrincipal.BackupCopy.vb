@@ -12,11 +12,6 @@ Partial Public Class FormPrincipal
         ' next list entry. A file that cannot be moved or copied is logged, reported and not counted.
         On Error Resume Next
 
-        Dim FORMAT_ACT As Date = Date.Now
-        Dim DATAFORMAT_NUM
-        DATAFORMAT_NUM = Year(FORMAT_ACT) & Microsoft.VisualBasic.Right("00" & Month(FORMAT_ACT), 2) & Microsoft.VisualBasic.Right("00" & DateAndTime.Day(FORMAT_ACT), 2)
-        DATAFORMAT_NUM = DATAFORMAT_NUM & "_" & Microsoft.VisualBasic.Right("00" & Hour(TimeOfDay), 2) & Microsoft.VisualBasic.Right("00" & Minute(TimeOfDay), 2) & Microsoft.VisualBasic.Right("00" & Second(TimeOfDay), 2)
-
         Dim TOTALFILES
         TOTALFILES = ListBox1.Items.Count
         Z_ACTUAL.Text = ""
@@ -59,8 +54,6 @@ Partial Public Class FormPrincipal
             Else
                 LONGITUD = Microsoft.VisualBasic.Right(RESPOSTA1, Len(RESPOSTA1) - 3)
             End If
-            Dim EXTENSION
-            EXTENSION = ""
             Dim BARRA
             BARRA = InStrRev(LONGITUD, "\")
             Dim FILEORIGEN, FILEDESTI, FILEDESTI2, NOMFILADD, NOMFILADD4, EXTENXENCRYP, NOMFILADD2, PUNT
@@ -93,9 +86,8 @@ Partial Public Class FormPrincipal
                 Call VERIFICAR_ERRORES_A_INFORMAR("WWARBB", "S")
             End If
 
-            Dim FLEN1, FLEN2
+            Dim FLEN1
             FLEN1 = DevuelveTamanoFichero(FILEDESTI2)
-            FLEN2 = DevuelveTamanoDisco(FILEDESTI)
             SUMA_TAM_FILE = SUMA_TAM_FILE + FLEN1
             ' The screen is refreshed on files 0, 10, 20 and so on to keep the loop fast. The
             ' final total is recomputed after the loop.
@@ -152,10 +144,6 @@ Partial Public Class FormPrincipal
                     End If
 
                     If COPIESX > 1 Then
-                        Dim FILEDESTIREN
-                        FILEDESTIREN = FILEDESTI & "_" & DATAFORMAT_NUM
-                        Dim CARPETA1 As String
-                        CARPETA1 = DESTIX & "Copy\"
                         Call HACER_LIMPIEZA(DESTIX & "Copy\", NOMFILADD, FILEORIGEN, NOMFILADD4, COPIESX)
                     End If
                 End If

@@ -19,12 +19,11 @@ Partial Public Class FormPrincipal
         ' Z_MINUTEX is the working list of candidates. It must be emptied first, or entries from
         ' an earlier folder would sit at the front and be deleted.
         If Z_MINUTEX.Items.Count > 0 Then Z_MINUTEX.Items.Clear()
-        Dim Arargo As String
-        Dim I = 0
+        Dim FITXER As String
         Try
-            For Each Arargo In Directory.GetFiles(CARPETX).OrderBy(Function(F) F, StringComparer.Ordinal)
-                If Strings.Left(Arargo, Len(CARPETXLAEXTENSION)) = CARPETXLAEXTENSION And Arargo <> CARPETXLAEXTENSION Then
-                    Z_MINUTEX.Items.Add(Arargo)
+            For Each FITXER In Directory.GetFiles(CARPETX).OrderBy(Function(F) F, StringComparer.Ordinal)
+                If Strings.Left(FITXER, Len(CARPETXLAEXTENSION)) = CARPETXLAEXTENSION And FITXER <> CARPETXLAEXTENSION Then
+                    Z_MINUTEX.Items.Add(FITXER)
                     Z_MINUTEX.Refresh()
                 End If
             Next
@@ -63,7 +62,6 @@ Partial Public Class FormPrincipal
         Else
             Nou = Strings.Right(CARPETACOPIES, Len(CARPETACOPIES) - 3)
         End If
-        Dim HABIACARPETA = 1
         Dim NARREL, DESAR
         For A As Integer = 1 To Len(Nou)
             NARREL = Mid(Nou, A, 1)
@@ -119,7 +117,6 @@ Partial Public Class FormPrincipal
         Dim ARXIUCOPIES As String = FIC
         Dim LINIA, DESENCRIP
         Dim LECTURA As String
-        Dim MAXLIN As Integer
         Dim FILECOPIES As New System.IO.StreamReader(ARXIUCOPIES)
         LINIA = ""
         List_Copys.Items.Clear()
@@ -127,7 +124,6 @@ Partial Public Class FormPrincipal
         Try
             Do
                 LECTURA = FILECOPIES.ReadLine
-                If LECTURA Is Nothing Then MAXLIN = MAXLIN - 1
                 ' The final Nothing from ReadLine also passes through DESENCRYPTACIO and is added
                 ' before the loop test stops.
                 DESENCRIP = DESENCRYPTACIO(LECTURA)
@@ -138,7 +134,6 @@ Partial Public Class FormPrincipal
                 End If
             Loop While LECTURA IsNot Nothing
             FILECOPIES.Close()
-            MAXLIN = MAXLIN - 1
         Catch EX As Exception
         End Try
         FILECOPIES.Close()
@@ -183,8 +178,8 @@ Partial Public Class FormPrincipal
     End Sub
     Public Sub SELECT_DESTINATION_FOLDER(ByVal DESTIX)
         Dim fsd As New FolderBrowserDialog
-        Dim blah As DialogResult = fsd.ShowDialog
-        If blah = DialogResult.OK Then
+        Dim RESPOSTA As DialogResult = fsd.ShowDialog
+        If RESPOSTA = DialogResult.OK Then
             folderName = fsd.SelectedPath
             If (fileOpened = False) Then
                 Dim _IBImportFolder = folderName
@@ -425,7 +420,7 @@ Partial Public Class FormPrincipal
         Dim MAXLINIES = DataGridViewProgs.Rows.Count
         Me.Refresh()
         If MAXLINIES < 1 Then Exit Sub
-        Dim NOMP, PARAR
+        Dim NOMP
         For FILX As Integer = 0 To MAXLINIES - 1
             NOMP = DataGridViewProgs.Item(1, FILX).Value
             ' ACCION_PROGRAMA receives the program name from column 0.
@@ -441,7 +436,6 @@ Partial Public Class FormPrincipal
                 DataGridViewProgs.Item(4, FILX).Value = ""
             End If
         Next
-        PARAR = "EXIT"
     End Sub
     Private Sub O_KRYPTO365_Click(sender As Object, e As EventArgs) Handles O_KRYPTO365.Click
         ' Krypto and Firewall need Premium, while Update and Hardware also accept Standard. All

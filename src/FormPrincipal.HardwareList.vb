@@ -101,7 +101,7 @@ Partial Public Class FormPrincipal
 
                 Dim rowCount = DataGridViewHardware.Rows.Count
                 Dim NROW = 0
-                Dim TYPUS, PAPET2, APARTAT, VALOR
+                Dim APARTAT
 
                 ' Fewer than two rows means nothing is updated.
                 If (rowCount < 2) Then
@@ -109,10 +109,7 @@ Partial Public Class FormPrincipal
                 End If
 
                 For NROW = 0 To (rowCount - 1)
-                    TYPUS = DataGridViewHardware.Item(0, NROW).Value
-                    PAPET2 = DataGridViewHardware.Item(1, NROW).Value
                     APARTAT = DataGridViewHardware.Item(2, NROW).Value
-                    VALOR = DataGridViewHardware.Item(3, NROW).Value
                     ' Only the first row whose column 2 equals CAMPO gets VALORX in column 1. The
                     ' sub returns at that match.
                     If (APARTAT <> CAMPO) Then
@@ -137,7 +134,7 @@ Partial Public Class FormPrincipal
         If (APARTADO = "WWARII") Then
             Dim rowCount = DataGridViewHardware.Rows.Count
             Dim NROW
-            Dim TYPUS, PAPET2, APARTAT, VALOR, PSEARCH, PSEARCH2
+            Dim PAPET2, PSEARCH, PSEARCH2
 
             If (rowCount < 2) Then
                 Exit Sub
@@ -156,10 +153,7 @@ Partial Public Class FormPrincipal
                     Continue For
                 End If
 
-                TYPUS = DataGridViewHardware.Item(0, NROW).Value
                 PAPET2 = DataGridViewHardware.Item(1, NROW).Value
-                APARTAT = DataGridViewHardware.Item(2, NROW).Value
-                VALOR = DataGridViewHardware.Item(3, NROW).Value
 
                 ' InStr returns 0 when the text is absent. Rows without "Estado:" are ignored.
                 PSEARCH = InStr(PAPET2, "Estado:")

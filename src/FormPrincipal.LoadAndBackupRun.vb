@@ -9,8 +9,6 @@ Partial Public Class FormPrincipal
 
 
     Public Sub HISTORIC(ByVal TIPUS, ByVal TEXTE)
-        Dim VBOOL = 0
-        Dim VBOOL_R = 0
         Dim DATAHORA As Date
         DATAHORA = Now()
         Dim AFITXER As String
@@ -70,8 +68,6 @@ Partial Public Class FormPrincipal
         ToolStripStatusLabel1.Text = "Backup365..."
         ToolStripProgressBar1.Value = 0
         StatusStrip1.Refresh()
-        Dim REP = ("C:\Belvotia\Lorrevik\B\config\")
-        Dim FITXER = REP & "copies.dll"
         LEER_FICHERO_COPIES("C:\Belvotia\Lorrevik\B\config\copies.dll")
     End Sub
 
@@ -397,8 +393,6 @@ Partial Public Class FormPrincipal
 
                 Catch ex As Exception
                     ' A folder that fails is skipped with its subtree, and nothing is logged.
-                    Dim DIRLEN
-                    DIRLEN = Len(Path)
                 End Try
             End If
         Next Path
