@@ -28,7 +28,6 @@ Partial Public Class FormPrincipal
 
     ' Método para obtener la dirección IP asociada a una interfaz específica
     Private Function ObtenerDireccionIP(interfaceId As String) As String
-        Dim propiedadesIPGlobales As IPGlobalProperties = IPGlobalProperties.GetIPGlobalProperties()
         Dim interfacesRed As NetworkInterface() = NetworkInterface.GetAllNetworkInterfaces()
         Dim direccionIP As String = "No disponible"
         ' The loop does not stop at the match. The first unicast address may be IPv4 or IPv6, and
@@ -67,7 +66,6 @@ Partial Public Class FormPrincipal
         End If
 
         Dim Archivo_Linea As String
-        Dim Lineas_Fin As Integer
         ' The reader is opened outside Try, so a read error still reaches the Close after End Try.
         ' A second Close on an already closed reader does nothing.
         Dim Lectura_Archivo As New System.IO.StreamReader(CStr(FIC))
@@ -82,9 +80,6 @@ Partial Public Class FormPrincipal
 
             Do
                 Archivo_Linea = Lectura_Archivo.ReadLine()
-                If Archivo_Linea Is Nothing Then
-                    Lineas_Fin = Lineas_Fin - 1
-                End If
                 ' Lines under 10 characters are skipped, including Nothing at end of file, whose
                 ' Len is 0. Continue Do still reaches the Loop Until test, so reading stops there.
                 If Len(Archivo_Linea) < 10 Then
@@ -129,7 +124,6 @@ Partial Public Class FormPrincipal
                 End If
             Loop Until Archivo_Linea Is Nothing
             Lectura_Archivo.Close()
-            Lineas_Fin = Lineas_Fin - 1
         Catch myerror As Exception
         End Try
         Lectura_Archivo.Close()
@@ -152,13 +146,9 @@ Partial Public Class FormPrincipal
 
         Dim Archivo_Linea As String
         Dim Lectura_Archivo As New System.IO.StreamReader(CStr(FIC))
-        Dim cuenta As Integer
         Try
             Do
                 Archivo_Linea = Lectura_Archivo.ReadLine()
-                If Archivo_Linea Is Nothing Then
-                    cuenta = cuenta - 1
-                End If
                 If Len(Archivo_Linea) < 51 Then
                     Continue Do
                 End If
@@ -168,7 +158,6 @@ Partial Public Class FormPrincipal
                 Z_MYMAC.Text = NAMEIP
             Loop Until Archivo_Linea Is Nothing
             Lectura_Archivo.Close()
-            cuenta = cuenta - 1
         Catch myerror As Exception
         End Try
         Lectura_Archivo.Close()
@@ -179,23 +168,17 @@ Partial Public Class FormPrincipal
 
 
     Sub LEER_FICHERO_TRACER(ByVal LINIA, ByVal IP, ByVal FIC, ByVal ACTIVOips)
-        Dim Lineas_Fin As Integer
         If File.Exists(FIC) = False Then Exit Sub
         Dim Archivo_Linea As String
         Dim Lectura_Archivo As New System.IO.StreamReader(CStr(FIC))
         Dim cuenta As Object
-        Dim cuenta2 As Object
         Dim Pos1 As Object
         Dim Pos2 As Object
         Dim Nombre_host As Object
         cuenta = 0
-        cuenta2 = 0
         Try
             Do
                 Archivo_Linea = Lectura_Archivo.ReadLine()
-                If Archivo_Linea Is Nothing Then
-                    Lineas_Fin = Lineas_Fin - 1
-                End If
                 If Len(Archivo_Linea) < 10 Then
                     Continue Do
                 End If
@@ -223,7 +206,6 @@ Partial Public Class FormPrincipal
                 End If
             Loop Until Archivo_Linea Is Nothing
             Lectura_Archivo.Close()
-            Lineas_Fin = Lineas_Fin - 1
         Catch myerror As Exception
         End Try
         Lectura_Archivo.Close()
@@ -371,7 +353,7 @@ Partial Public Class FormPrincipal
             Dim Fecha As Date = Date.Now
             ' Month and day are left-padded to two digits, so month 3 and day 5 become "0305"
             ' after the year.
-            DATEOF = CStr(Year(Fecha)) & Strings.Right("00" & CStr(Month(Fecha)), 2) & Strings.Right("00" & CStr(DateAndTime.Day(Fecha)), 2)
+            DATEOF = Year(Fecha) & Strings.Right("00" & Month(Fecha), 2) & Strings.Right("00" & DateAndTime.Day(Fecha), 2)
             ' Records are handed to HISTORIC_LICENCIA in this order, each with a "<br>" suffix: a
             ' marker, the version text, two download locations, then the date. Each field ends
             ' with ";".

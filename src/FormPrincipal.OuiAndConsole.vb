@@ -39,8 +39,8 @@ Partial Public Class FormPrincipal
         Dim line As String
         Dim sr As New StreamReader(FICSORTIDA)
         Try
-            Dim tipus, codi, codiMAC, PosCarac
-            Dim text, text1, PrimCaracText0, PrimCaracText1
+            Dim tipus, codiMAC, PosCarac
+            Dim text, text1, PrimCaracText0
             Do
                 line = sr.ReadLine()
                 ' At end of file the counter is decremented and then incremented, so it stays at
@@ -113,7 +113,7 @@ Partial Public Class FormPrincipal
                     End If
                 Loop
                 Dim car
-                car = Chr(9)
+                car = vbTab
                 PosCarac = InStr(text1, car)
                 If PosCarac > 0 Then
                     text1 = Mid(text1, 1, PosCarac - 1)
@@ -150,12 +150,6 @@ salir:
     ''' Each call opens the file, appends one UTF-8 line and closes it.
     ''' </summary>
     Public Sub CREAR_OUI(ByVal FICFINAL, ByVal TEXTE)
-        Dim codi
-        Dim cont = 0
-        Dim park = 0
-        Dim RES
-        Dim fecha_actual As DateTime = DateTime.Now
-
         Dim strFilePath = FICFINAL
         Dim swFromFile As StreamWriter
         swFromFile = New StreamWriter(strFilePath, True, System.Text.Encoding.UTF8)
@@ -173,12 +167,6 @@ salir:
     Public Sub HISTORIC_LICENCIA(ByVal TIPUS, ByVal TEXTE)
         'Utilitzem aquest procediment per a crear l'historic de les accions, coses que passen en el programa
         'Quan es capturen errors o quan el programa fa coses. Com sempre s'escriu a l'historic cada acció que es fa
-
-        Dim codi
-        Dim cont = 0
-        Dim park = 0
-        Dim RES
-        Dim fecha_actual As DateTime = DateTime.Now
 
         Dim strFilePath = "C:\Belvotia\Lorrevik\Install\version"
         Dim swFromFile As StreamWriter

@@ -43,14 +43,6 @@ Partial Public Class FormPrincipal
     End Sub
 
     Public Sub CREARFICTECNIC(FIC, TEXTE)
-        Dim OKK As Object
-        Dim DESTINI As Object
-        Dim AVUI As Date
-        AVUI = Date.Now
-
-        DESTINI = 0
-        OKK = 0
-
         Dim FXE As String
         FXE = FIC
         Dim PROGOLOG As StreamWriter
@@ -294,12 +286,6 @@ BYE:
     End Sub
 
     Private Sub List_perso_DoubleClick(sender As Object, e As EventArgs) Handles List_perso.DoubleClick
-        Dim ITIPUSALERTA As Object
-        Dim IMENSAJE As Object
-        Dim ICONTADOR As Object
-
-        Dim USUARI_001 As Boolean
-
     End Sub
 
     Private Sub TimerCanvis_Tick(sender As Object, e As EventArgs) Handles TimerCanvis.Tick
@@ -392,7 +378,7 @@ BYE:
 
         OBJECTEPROV = List_From_Krypto.SelectedItem
         TOLOCAT = List_From_Krypto.SelectedIndex
-        ZAN001 = InputBox("Eliminar? S/N" & Chr(10) & OBJECTEPROV, "Belvotia 365")
+        ZAN001 = InputBox("Eliminar? S/N" & vbLf & OBJECTEPROV, "Belvotia 365")
 
         If ZAN001 = "S" And TOLOCAT >= 0 Then
             List_From_Krypto.Items.Item(TOLOCAT) = ""

@@ -49,13 +49,11 @@ Module ModulEncrypt
         Dim sr As System.IO.StreamReader = New System.IO.StreamReader(XFICHERO)
         Dim CADENAORIGEN As Object = ""
         Dim XTEXTCLARO As Object = ""
-        Dim XCUENTA = 1
         Do
             XTEXT = sr.ReadLine()
             If XTEXT = "" Then Exit Do
             CADENAORIGEN = DESENCRYPTACIO(XTEXT)
             XTEXTCLARO = XTEXTCLARO & vbLf & CADENAORIGEN
-            XCUENTA = XCUENTA + 1
         Loop Until sr.EndOfStream
         sr.Close()
         LLEGIR_MISSATGE = XTEXTCLARO
@@ -1142,7 +1140,7 @@ SORTIR:
         Dim CADENASERVER, CADENAARPEX
         Dim CADENABAT As String = "C:\Belvotia\Backup365\" & USUARI & "\arpa\" & "arpa.bat"
         CADENASERVER = "C:\Belvotia\Backup365\" & USUARI & "\arpa\" & "arpa.sys"
-        CADENAARPEX = "arp -a > " & Chr(34) & CADENASERVER & Chr(34)
+        CADENAARPEX = "arp -a > " & ControlChars.Quote & CADENASERVER & ControlChars.Quote
         If File.Exists(CADENABAT) Then File.Delete(CADENABAT)
         Dim archivo As System.IO.StreamWriter
         archivo = New System.IO.StreamWriter(CADENABAT, True, System.Text.Encoding.ASCII)
