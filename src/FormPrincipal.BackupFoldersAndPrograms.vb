@@ -83,18 +83,6 @@ Partial Public Class FormPrincipal
         Next A
     End Sub
     ''' <summary>
-    ''' Returns the free space in KiB of the drive named by the first three characters, such as
-    ''' "D:\". The Integer holds at most 2,147,483,647 KiB (about 2 TiB); more than that throws
-    ''' OverflowException.
-    ''' </summary>
-    Private Function DevuelveTamanoDisco(ByVal _filePath As String) As Integer
-        _filePath = Strings.Left(_filePath, 3)
-        Dim infoDisco As New DriveInfo(_filePath)
-        Dim dArea = infoDisco.TotalFreeSpace / 1024
-        Return dArea
-    End Function
-
-    ''' <summary>
     ''' Returns the size in KiB, rounded to even: 1536 bytes gives 2, 2560 gives 2, and up to 512
     ''' bytes gives 0. A file that does not exist also gives 0.
     ''' </summary>
